@@ -1,0 +1,74 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class TreeViewSeeker
+    Inherits System.Windows.Forms.UserControl
+
+    'UserControl overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Me.txtFind = New System.Windows.Forms.TextBox
+        Me.scbFind = New System.Windows.Forms.VScrollBar
+        Me.lblPos = New System.Windows.Forms.Label
+        Me.tmrSelect = New System.Windows.Forms.Timer(Me.components)
+        Me.SuspendLayout()
+        '
+        'txtFind
+        '
+        Me.txtFind.Location = New System.Drawing.Point(0, 0)
+        Me.txtFind.Name = "txtFind"
+        Me.txtFind.Size = New System.Drawing.Size(94, 20)
+        Me.txtFind.TabIndex = 0
+        '
+        'scbFind
+        '
+        Me.scbFind.LargeChange = 1
+        Me.scbFind.Location = New System.Drawing.Point(94, 0)
+        Me.scbFind.Name = "scbFind"
+        Me.scbFind.Size = New System.Drawing.Size(12, 20)
+        Me.scbFind.TabIndex = 1
+        Me.scbFind.Visible = False
+        '
+        'lblPos
+        '
+        Me.lblPos.AutoSize = True
+        Me.lblPos.Location = New System.Drawing.Point(112, 3)
+        Me.lblPos.Name = "lblPos"
+        Me.lblPos.Size = New System.Drawing.Size(0, 13)
+        Me.lblPos.TabIndex = 2
+        '
+        'tmrSelect
+        '
+        '
+        'TreeViewSeeker
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.Controls.Add(Me.lblPos)
+        Me.Controls.Add(Me.scbFind)
+        Me.Controls.Add(Me.txtFind)
+        Me.Name = "TreeViewSeeker"
+        Me.Size = New System.Drawing.Size(217, 20)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents scbFind As System.Windows.Forms.VScrollBar
+    Friend WithEvents lblPos As System.Windows.Forms.Label
+    Public WithEvents txtFind As System.Windows.Forms.TextBox
+    Friend WithEvents tmrSelect As System.Windows.Forms.Timer
+
+End Class
