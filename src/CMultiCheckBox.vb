@@ -384,7 +384,7 @@ Partial Public Class CMultiCheckBox
 
         mo_frmTree = New frmMultiTreeView(Me, ml_treeViewModeMulti, ml_treeViewModeOnlyLeafs)
         mo_frmTree.Text = mc_title
-        PracCest.UmistitDialog(mo_frmTree, PracCest.eUmistitDialogRezim.BoxVSouradnicichR0dolu, Me.PointToScreen(New Drawing.Point(Me.Width, Me.Height)), Math.Max(Me.Width, mo_frmTree.MaxWidth()), Math.Max(100, mo_frmTree.TotalHeight()), False, False)
+        PracCest.UmistitDialog(mo_frmTree, PracCest.eUmistitDialogRezim.PravyHorniRoh, Me.PointToScreen(New Drawing.Point(Me.Width, Me.Height)), Math.Max(Me.Width, mo_frmTree.MaxWidth()), Math.Max(100, mo_frmTree.TotalHeight()), False, False)
         mo_frmTree.Show()
       Else
         If Not mo_frmItems Is Nothing AndAlso mo_frmItems.ZavrenoTS > Date.Now.AddMilliseconds(-200) Then Return
@@ -393,7 +393,7 @@ Partial Public Class CMultiCheckBox
 
         mo_frmItems = New frmMultiCheckBox(Me)
         mo_frmItems.Text = mc_title
-        PracCest.UmistitDialog(mo_frmItems, PracCest.eUmistitDialogRezim.BoxVSouradnicichR0dolu, Me.PointToScreen(New Drawing.Point(Me.Width, Me.Height)), Me.Width, 0, False, False)
+        PracCest.UmistitDialog(mo_frmItems, PracCest.eUmistitDialogRezim.PravyHorniRoh, Me.PointToScreen(New Drawing.Point(Me.Width, Me.Height)), Me.Width, 0, False, False)
         mo_frmItems.Show()
       End If
     End If

@@ -549,11 +549,11 @@ Public Class CasTextBox
             ' control's lower right corner in screen coordinates.
             If mo_PrvniCas Is Nothing Then
                 lo_CasComboBox = New frmCasComboBox(Me)
-                PracCest.UmistitDialog(lo_CasComboBox, PracCest.eUmistitDialogRezim.PodlePozice, Me.PointToScreen(New Point(Me.Width, Me.Height)), 0, 0, False, False)
+                PracCest.UmistitDialog(lo_CasComboBox, PracCest.eUmistitDialogRezim.PravyHorniRoh, Me.PointToScreen(New Point(Me.Width, Me.Height)), 0, 0, False, False)
                 lo_CasComboBox.Show()
             Else
                 lo_CasIntervalBox = New frmCasIntervalBox(mo_PrvniCas, Me, mn_km, mn_rychlost1, mn_rychlost2)
-                PracCest.UmistitDialog(lo_CasIntervalBox, PracCest.eUmistitDialogRezim.PodlePozice, Me.PointToScreen(New Point(Me.Width, Me.Height)), 0, 0, False, False)
+                PracCest.UmistitDialog(lo_CasIntervalBox, PracCest.eUmistitDialogRezim.PravyHorniRoh, Me.PointToScreen(New Point(Me.Width, Me.Height)), 0, 0, False, False)
                 lo_CasIntervalBox.Show()
             End If
         End If

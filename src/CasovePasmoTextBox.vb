@@ -340,7 +340,7 @@ Public Class CasovePasmoTextBox
         Dim lfrm_comboPasmo As New frmCasovePasmoComboBox(Me)
         ' A new picker window opens on every click. It is modeless and placed from the control's
         ' bottom-right corner in screen coordinates.
-        PracCest.UmistitDialog(lfrm_comboPasmo, PracCest.eUmistitDialogRezim.ko, Me.PointToScreen(New Point(Me.Width, Me.Height)), 0, 0, False, False)
+        PracCest.UmistitDialog(lfrm_comboPasmo, PracCest.eUmistitDialogRezim.PravyHorniRoh, Me.PointToScreen(New Point(Me.Width, Me.Height)), 0, 0, False, False)
         lfrm_comboPasmo.Show()
     End Sub
 

@@ -324,7 +324,7 @@ Public Class CisloTextBox
 
             mo_frmKalkulacka = New frmCisloComboBox(Me)
             ' The popup is placed at the control's bottom-right corner, in screen coordinates.
-            PracCest.UmistitDialog(mo_frmKalkulacka, PracCest.eUmistitDialogRezim.Mys, Me.PointToScreen(New Point(Me.Width, Me.Height)), 0, 0, False, False)
+            PracCest.UmistitDialog(mo_frmKalkulacka, PracCest.eUmistitDialogRezim.PravyHorniRoh, Me.PointToScreen(New Point(Me.Width, Me.Height)), 0, 0, False, False)
             mo_frmKalkulacka.Show()
         End If
     End Sub

@@ -268,7 +268,7 @@ Partial Public Class DatumTextBox
 
                 ' Places the picker relative to the control's bottom-right corner in screen
                 ' coordinates.
-                PracCest.UmistitDialog(lfrm_frm, PracCest.eUmistitDialogRezim.POD_STREDEM_BODU, Me.PointToScreen(New Point(Me.Width, Me.Height)), 0, 0, False, False)
+                PracCest.UmistitDialog(lfrm_frm, PracCest.eUmistitDialogRezim.PravyHorniRoh, Me.PointToScreen(New Point(Me.Width, Me.Height)), 0, 0, False, False)
 
                 AddHandler lfrm_frm.DatumVybrano, AddressOf DatumVybrano
                 ' ShowDialog blocks until the picker closes; Show returns at once and the picker

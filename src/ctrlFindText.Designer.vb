@@ -89,7 +89,7 @@ Partial Class ctrlFindText
                 ImageListNacten(Me.imlIkonyMini, "imlIkonyMini@" + "ctrlFindText.Designer.vb")
             End If
         Catch ex As System.Exception
-            ChybaNacteniImageListu(Me.imlIkonyMini, Nothing)
+            PracCest.ChybaNacteniImageListu(Me.imlIkonyMini, Nothing)
         End Try
         '
         'lblFindModeDesc
@@ -130,7 +130,7 @@ Partial Class ctrlFindText
                 ImageListNacten(Me.imlIkony, "imlIkony@" + "ctrlFindText.Designer.vb")
             End If
         Catch ex As System.Exception
-            ChybaNacteniImageListu(Me.imlIkony, Nothing)
+            PracCest.ChybaNacteniImageListu(Me.imlIkony, Nothing)
         End Try
         '
         'imgFind
