@@ -1069,7 +1069,7 @@ Partial Public Class CMultiCheckBox
   End Sub
 
   Private Sub CMultiCheckBox_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter
-    If txtText.Enabled Then txtText.Select()
+    If txtText.Enabled And Me.ActiveControl IsNot txtText Then txtText.Select()
   End Sub
 
   Private Sub ResizeControls(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize

@@ -724,7 +724,7 @@ Public Class CasTextBox
     End Sub
     Private Sub CasTextBox_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Enter
         ' Entering the control puts focus in the hours field.
-        If txtHodina.Enabled Then
+        If txtHodina.Enabled And Me.ActiveControl IsNot txtHodina Then
             txtHodina.Select()
         End If
     End Sub

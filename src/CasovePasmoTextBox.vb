@@ -490,7 +490,7 @@ Public Class CasovePasmoTextBox
 
     Private Sub CasovePasmoTextBox_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Enter
         ' Focus given to the whole control is passed to the text box.
-        If Me.txtPosun.Enabled Then Me.txtPosun.Select()
+        If Me.txtPosun.Enabled And Me.ActiveControl IsNot Me.txtPosun Then Me.txtPosun.Select()
     End Sub
 
     ''' <summary>

@@ -515,7 +515,7 @@ Public Class CisloTextBox
     ''' all of it so typing replaces the value.
     ''' </summary>
     Private Sub CisloTextBox_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter
-        If Me.txtCislo.Enabled Then
+        If Me.txtCislo.Enabled And Me.ActiveControl IsNot Me.txtCislo Then
             Me.txtCislo.Select()
         End If
     End Sub

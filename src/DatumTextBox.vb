@@ -409,7 +409,7 @@ Partial Public Class DatumTextBox
     End Sub
     Private Sub DatumTextBox_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter
         ' Entering the control puts the caret in the day field.
-        If txtDen.Enabled Then txtDen.Select()
+        If txtDen.Enabled And Me.ActiveControl IsNot txtDen Then txtDen.Select()
     End Sub
 #End Region
     ''' <summary>

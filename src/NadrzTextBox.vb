@@ -207,7 +207,7 @@ Public Class NadrzTextBox
     End Sub
 
     Private Sub CisloTextBox_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter
-        If txtStav.Enabled Then txtStav.Select()
+        If txtStav.Enabled And Me.ActiveControl IsNot txtStav Then txtStav.Select()
     End Sub
 
     ''' <summary>

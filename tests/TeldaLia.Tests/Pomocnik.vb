@@ -18,9 +18,10 @@ Module Pomocnik
         Loop
     End Function
 
-    ''' <summary>Calls a method of the object, public or not, such as an event handler.</summary>
+    ''' <summary>Calls a method of the object (or, given a Type, a shared one), public or not, such as
+    ''' an event handler.</summary>
     Function Zavolej(ByVal objekt As Object, ByVal jmeno As String, ParamArray argumenty() As Object) As Object
-        Dim typ As Type = objekt.GetType()
+        Dim typ As Type = If(TypeOf objekt Is Type, CType(objekt, Type), objekt.GetType())
         Do
             For Each metoda As MethodInfo In typ.GetMethods(Vse Or BindingFlags.DeclaredOnly)
                 If metoda.Name = jmeno AndAlso metoda.GetParameters().Length = argumenty.Length Then Return metoda.Invoke(objekt, argumenty)
