@@ -21,15 +21,17 @@ Friend Class CCisloOperace
     ''' count 1 plus digit 5 gives 12.5, count 2.
     ''' </summary>
     Public Sub PridejCifru(ByRef fn_cifra As Double)
+        ' A digit extends the number away from zero, on the side of its sign.
+        Dim ln_cifra As Double = If(mn_cislo < 0, -fn_cifra, fn_cifra)
         If mn_pocetDesMist = 0 Then
-            mn_cislo = mn_cislo * 10 + fn_cifra
+            mn_cislo = mn_cislo * 10 + ln_cifra
         Else
             Dim lc_delitel As Double = 1
             For i As Integer = 1 To mn_pocetDesMist
                 lc_delitel = lc_delitel / 10
             Next
 
-            mn_cislo = mn_cislo + fn_cifra * lc_delitel
+            mn_cislo = mn_cislo + ln_cifra * lc_delitel
             mn_pocetDesMist += 1
         End If
     End Sub
@@ -51,7 +53,7 @@ Friend Class CCisloOperace
                 lc_delitel = lc_delitel * 10
             Next
 
-            mn_cislo = Int(mn_cislo * lc_delitel) / lc_delitel
+            mn_cislo = Fix(mn_cislo * lc_delitel) / lc_delitel
         End If
     End Sub
 

@@ -80,9 +80,9 @@ Public Class CasovePasmoTextBox
             End Try
 
             ' The hour's sign also applies to the minutes: "-5:30" gives -5.5 and "+5:30" gives
-            ' 5.5. The check is on the integer hour, so "-0:30" gives +0.5. Only the first colon
-            ' splits the text.
-            If ln_x < 0 Then
+            ' 5.5. With hour 0 the sign is read from the text, so "-0:30" gives -0.5. Only the
+            ' first colon splits the text.
+            If ln_x < 0 Or lc_x.TrimStart().StartsWith("-") Then
                 Return Convert.ToDouble(ln_x - ln_m / 60)
             Else
                 Return Convert.ToDouble(ln_x + ln_m / 60)

@@ -389,13 +389,13 @@ Partial Public Class TELDALINComboBox
         Me.Select(ln_starts, Me.Text.Length - ln_starts)
       Else
         Dim lb_vymazano As Boolean = False
-        ' This restores the held value's text. Reference identity works because mo_Value is only
-        ' ever Nothing or an Id taken from mo_items. A rejected "Abx" over held "Abc" selects
-        ' from 2, length 1.
+        ' This restores the held value's text, found by value: a boxed Id is copied on
+        ' assignment, so reference identity does not hold. A rejected "Abx" over held "Abc"
+        ' selects from 2, length 1.
         If ml_onlyItems And (Not mo_Value Is Nothing Or Me.Text.Length > 0) Then
           Beep()
           For ln_i As Integer = 0 To mo_items.Count - 1
-            If CType(mo_items(ln_i), CKROBComboBoxItem).Id Is mo_Value Then
+            If Object.Equals(CType(mo_items(ln_i), CKROBComboBoxItem).Id, mo_Value) Then
               Dim ln_starts As Integer = Me.Text.Length
               ml_Ignoruj = True
               Me.Text = CType(mo_items(ln_i), CKROBComboBoxItem).Text

@@ -317,7 +317,7 @@ Public Class frmCasComboBox
             End If
             ' Example: tick 17 gives hour 3, then minute 17 drops to 2, times 12 is 24, rounded to
             ' 25, so 3:25.
-            ln_hodiny = mn_poledne * 12 + Convert.ToInt32(ln_dilek / 5)
+            ln_hodiny = mn_poledne * 12 + Convert.ToInt32(ln_dilek) \ 5
             ln_minuty = Convert.ToInt32(ln_dilek)
             Do While ln_minuty > 5
                 ln_minuty -= 5
