@@ -37,3 +37,63 @@ Public Class CasTextBoxTests
         form.Close()
     End Sub
 End Class
+
+Public Class CasTextBoxRuleTests
+    Private Shared Function Pole(ByVal cas As CasTextBox, ByVal jmeno As String) As TextBox
+        Return CType(Clen(cas, jmeno), TextBox)
+    End Function
+
+    <Fact>
+    Public Sub J3_TypingHoursAndMinutesGivesCas()
+        Dim cas As New CasTextBox
+        Dim form As Form = Formular(cas)
+        Dim hotovo As Integer = 0, zmen As Integer = 0
+        AddHandler cas.EditCompleted, Sub() hotovo += 1
+        AddHandler cas.TextChanged, Sub() zmen += 1
+        Dim klavesa As New KeyPressEventArgs("a"c)
+        Zavolej(cas, "txtHodina_KeyPress", Pole(cas, "txtHodina"), klavesa)
+        Assert.True(klavesa.Handled)
+        Pole(cas, "txtHodina").SelectedText = "12"
+        Assert.True(Pole(cas, "txtMinuta").Focused)
+        Pole(cas, "txtMinuta").SelectedText = "3"
+        Assert.Equal(0, hotovo)
+        Pole(cas, "txtMinuta").SelectedText = "5"
+        Assert.Equal(1, hotovo)
+        Assert.True(zmen >= 3)
+        Assert.True(cas.Ok)
+        Assert.Equal(New Date(1, 1, 1, 12, 35, 0), cas.Cas)
+        Assert.Equal(755, cas.CelkemMinut)
+        Assert.Equal(45300, cas.CelkemVterin)
+        Assert.Equal("12:35", cas.CasAsString)
+        ' An empty minute field is a partly filled, invalid time.
+        Pole(cas, "txtMinuta").Text = ""
+        Assert.False(cas.Ok)
+        Assert.Equal(Color.Red, Pole(cas, "txtHodina").ForeColor)
+        form.Close()
+    End Sub
+
+    <Fact>
+    Public Sub OkRuleWithAndWithoutDoba()
+        Dim cas As New CasTextBox
+        Dim form As Form = Formular(cas)
+        cas.CasAsString = "24:00"
+        Assert.False(cas.Ok)
+        cas.Doba = True
+        Assert.True(cas.Ok)
+        cas.CelkemMinut = 26 * 60 + 30
+        Assert.Equal("26:30", cas.CasAsString)
+        Assert.True(cas.Ok)
+        cas.Doba = False
+        Assert.False(cas.Ok)
+        cas.CasAsString = "7:60"
+        Assert.False(cas.Ok)
+        cas.ZapnoutEditaciVterin()
+        cas.CasAsString = "7:05"
+        Assert.False(cas.Ok)
+        cas.CasAsString = "7:05:09"
+        Assert.Equal(7 * 3600 + 5 * 60 + 9, cas.CelkemVterin)
+        cas.CasAsString = ""
+        Assert.True(cas.Ok)
+        form.Close()
+    End Sub
+End Class
