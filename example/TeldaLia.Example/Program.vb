@@ -103,7 +103,7 @@ Module Program
                                            End Sub
         AddHandler hledani.CurrentResultChanged, Sub(typ) Vypis("CurrentResult", hledani.CurrentResult())
 
-        Dim mrizka = Pridej("DataGridView + DataGridViewSeeker", New DataGridView With {.DataSource = obce, .Width = 250, .Height = 120})
+        Dim mrizka = Pridej("DataGridView + DataGridViewSeeker", New DataGridView With {.DataSource = obce, .AllowUserToAddRows = False, .Width = 250, .Height = 120})
         AddHandler mrizka.CurrentCellChanged, Sub() If mrizka.CurrentCell IsNot Nothing Then Vypis("Řádek", mrizka.CurrentCell.RowIndex)
         Pridej("", New DataGridViewSeeker With {.Grid = mrizka, .GridColumn1 = "Nazev"})
 
