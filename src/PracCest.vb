@@ -122,7 +122,7 @@ Public Module PracCest
                 Try
                     ' StackTrace is Nothing for an exception that was never thrown; Replace then
                     ' fails and that level's trace is left out.
-                    LOsb.AppendLine(LCRadka + fo_Ex.StackTrace.Replace(vbCrLf, vbCrLf + LCRadka))
+                    LOsb.AppendLine(LCRadka + fo_Ex.StackTrace.Replace(Environment.NewLine, Environment.NewLine + LCRadka))
                 Catch
                 End Try
                 LCRadka += "   "
@@ -133,7 +133,7 @@ Public Module PracCest
         Dim LCTmp As String = LOsb.ToString
         ' Drops the line break left by the last AppendLine. The Nothing check above ensures at
         ' least one line was appended.
-        Return LCTmp.Substring(0, LCTmp.Length - vbCrLf.Length)
+        Return LCTmp.Substring(0, LCTmp.Length - Environment.NewLine.Length)
     End Function
     ''' <summary>
     ''' There is no right-bottom corner; UmistitDialog throws NotImplementedException for any value
