@@ -1,4 +1,6 @@
 Public Class CMultiCheckBoxTests
+    Inherits TestOken
+
     Private Shared Function Barvy() As CMultiCheckBox
         Dim vyber As New CMultiCheckBox With {.Width = 250}
         vyber.AddItem("červená", 1)
@@ -100,6 +102,8 @@ Public Class CMultiCheckBoxTests
 End Class
 
 Public Class TreeViewExTests
+    Inherits TestOken
+
     ' ScrollbarVerticalPosition calls Windows' User32 (GetScrollPos, SetScrollPos) and cannot run
     ' under Mono, so it has no test.
     <Fact>

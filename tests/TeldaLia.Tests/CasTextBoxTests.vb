@@ -1,4 +1,6 @@
 Public Class CasTextBoxTests
+    Inherits TestOken
+
     <Fact>
     Public Sub J5_IntervalBoxWritesArrivalIntoSecondBox()
         Dim prvni As New CasTextBox, druhy As New CasTextBox
@@ -39,6 +41,8 @@ Public Class CasTextBoxTests
 End Class
 
 Public Class CasTextBoxRuleTests
+    Inherits TestOken
+
     Private Shared Function Pole(ByVal cas As CasTextBox, ByVal jmeno As String) As TextBox
         Return CType(Clen(cas, jmeno), TextBox)
     End Function

@@ -1,4 +1,6 @@
 Public Class CasovePasmoTextBoxTests
+    Inherits TestOken
+
     ''' <summary>The zone table of the Friend module TeldaLiaModule.</summary>
     Private Shared Function CasovaPasma() As SortedDictionary(Of String, CCasovePasmo)
         Return GetType(CCasovePasmo).Assembly.GetType("TeldaLia.TeldaLiaModule").GetMethod("CasovaPasma").Invoke(Nothing, Nothing)

@@ -1,4 +1,6 @@
 Public Class CisloTextBoxTests
+    Inherits TestOken
+
     Private Shared Sub Stiskni(ByVal kalkulacka As Form, ByVal klavesy As String)
         For Each znak As Char In klavesy
             Zavolej(kalkulacka, "frmCisloComboBox_KeyPress", kalkulacka, New KeyPressEventArgs(znak))
@@ -27,6 +29,8 @@ Public Class CisloTextBoxTests
 End Class
 
 Public Class CisloTextBoxRuleTests
+    Inherits TestOken
+
     <Fact>
     Public Sub J6_TypingSteppingAndWheelWriteCisloFloat()
         Dim cislo As New CisloTextBox With {.Format = "0.00"}

@@ -1,4 +1,6 @@
 Public Class DatumTextBoxTests
+    Inherits TestOken
+
     Private Shared Function Pole(ByVal datum As DatumTextBox, ByVal jmeno As String) As TextBox
         Return CType(Clen(datum, jmeno), TextBox)
     End Function

@@ -1,4 +1,6 @@
 Public Class DropdownButtonTests
+    Inherits TestOken
+
     <Fact>
     Public Sub J23_PaintsArrowAndArrowClickOpensMenu()
         Dim tlacitko As New Button With {.Text = "Uložit", .Width = 100, .Height = 24}

@@ -1,4 +1,6 @@
 Public Class FocusTests
+    Inherits TestOken
+
     ''' <summary>Under Mono, focusing a child raised the control's Enter again inside its own Select
     ''' and the stack overflowed, ending the whole test run.</summary>
     <Fact>

@@ -1,4 +1,6 @@
 Public Class ItemsTextBoxTests
+    Inherits TestOken
+
     Private Shared Function Obce() As DataTable
         Dim tabulka As New DataTable
         tabulka.Columns.Add("Nazev")
@@ -118,6 +120,8 @@ Public Class ItemsTextBoxTests
 End Class
 
 Public Class OtherControlTests
+    Inherits TestOken
+
     <Fact>
     Public Sub J24_TabsToolbarAddsRemovesAndSelectsByClick()
         Dim zalozky As New TabsToolbar With {.Width = 400, .Height = 24}

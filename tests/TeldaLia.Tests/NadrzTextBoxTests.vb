@@ -1,4 +1,6 @@
 Public Class NadrzTextBoxTests
+    Inherits TestOken
+
     <Fact>
     Public Sub J8_TankLevelTypedSteppedAndClicked()
         Dim nadrz As New NadrzTextBox With {.Width = 300, .Kapacita = 60}

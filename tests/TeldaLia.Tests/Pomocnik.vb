@@ -2,6 +2,15 @@ Imports System.Reflection
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
+''' <summary>Base of the test classes. WinForms would install its synchronisation context on the test
+''' thread when the first control is made, and xunit's continuations posted there wait for a message
+''' loop that never runs; under Mono the run then hangs at random.</summary>
+Public MustInherit Class TestOken
+    Shared Sub New()
+        WindowsFormsSynchronizationContext.AutoInstall = False
+    End Sub
+End Class
+
 ''' <summary>Reaches the library's Friend and Private members the way the tests need them.</summary>
 Module Pomocnik
     Private Const Vse As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic

@@ -1,4 +1,6 @@
 Public Class PracCestTests
+    Inherits TestOken
+
     Private Const Klic As String = "SOFTWARE\TELDALIN software\AUTOPLAN"
     ''' <summary>The Friend class CKonfigurace that keeps the settings in the registry.</summary>
     Private Shared ReadOnly Konfigurace As Type = GetType(PracCest).Assembly.GetType("TeldaLia.CKonfigurace")

@@ -1,4 +1,6 @@
 Public Class SeekerTests
+    Inherits TestOken
+
     <Fact>
     Public Sub J13_GridSeekerMovesCurrentRow()
         Dim tabulka As New DataTable

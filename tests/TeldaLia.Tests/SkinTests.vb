@@ -1,6 +1,8 @@
 Imports TeldalinLNG.Skinovani
 
 Public Class SkinTests
+    Inherits TestOken
+
     <Fact>
     Public Sub J26_CtrlSkinListsShippedSkinsAndSavesChangedChoice()
         Dim ulozeny As CSkin = AktualniSkin

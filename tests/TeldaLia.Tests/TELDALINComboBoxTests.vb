@@ -1,4 +1,6 @@
 Public Class TELDALINComboBoxTests
+    Inherits TestOken
+
     Private Shared Function Mesta() As DataTable
         Dim tabulka As New DataTable
         tabulka.Columns.Add("Id", GetType(Integer))
