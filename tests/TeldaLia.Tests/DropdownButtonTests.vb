@@ -1,26 +1,27 @@
 Public Class DropdownButtonTests
-    Inherits TestOken
-
     <Fact>
     Public Sub J23_PaintsArrowAndArrowClickOpensMenu()
-        Dim tlacitko As New Button With {.Text = "Uložit", .Width = 100, .Height = 24}
-        Dim form As Form = Formular(tlacitko)
-        Dim vybrano As Object = Nothing
-        DropdownButton.Init(tlacitko, Sub(b) vybrano = "tlačítko", Sub(b, text, hodnota) vybrano = hodnota, True)
-        DropdownButton.AddDropdownItem(tlacitko, "Jako PDF", 1)
-        DropdownButton.AddDropdownItem(tlacitko, "Jako XML", 2)
-        Dim obraz As New Bitmap(100, 24)
-        Using g As Graphics = Graphics.FromImage(obraz)
-            g.Clear(Color.White)
-            Zavolej(GetType(DropdownButton), "_Paint", tlacitko, New PaintEventArgs(g, New Rectangle(0, 0, 100, 24)))
-        End Using
-        ' The 9 px arrow is centred in the 17 px zone at the right: its top row spans x 85 to 93.
-        Assert.Equal(Color.Black.ToArgb(), obraz.GetPixel(89, 10).ToArgb())
-        Zavolej(GetType(DropdownButton), "_Click", tlacitko, Mys(90, 10))
-        Assert.Equal(2, tlacitko.ContextMenuStrip.Items.Count)
-        tlacitko.ContextMenuStrip.Items(1).PerformClick()
-        Assert.Equal(2, vybrano)
-        tlacitko.ContextMenuStrip.Close()
-        form.Close()
+        NaVlakne(
+            Sub()
+                Dim tlacitko As New Button With {.Text = "Uložit", .Width = 100, .Height = 24}
+                Dim form As Form = Formular(tlacitko)
+                Dim vybrano As Object = Nothing
+                DropdownButton.Init(tlacitko, Sub(b) vybrano = "tlačítko", Sub(b, text, hodnota) vybrano = hodnota, True)
+                DropdownButton.AddDropdownItem(tlacitko, "Jako PDF", 1)
+                DropdownButton.AddDropdownItem(tlacitko, "Jako XML", 2)
+                Dim obraz As New Bitmap(100, 24)
+                Using g As Graphics = Graphics.FromImage(obraz)
+                    g.Clear(Color.White)
+                    Zavolej(GetType(DropdownButton), "_Paint", tlacitko, New PaintEventArgs(g, New Rectangle(0, 0, 100, 24)))
+                End Using
+                ' The 9 px arrow is centred in the 17 px zone at the right: its top row spans x 85 to 93.
+                Assert.Equal(Color.Black.ToArgb(), obraz.GetPixel(89, 10).ToArgb())
+                Zavolej(GetType(DropdownButton), "_Click", tlacitko, Mys(90, 10))
+                Assert.Equal(2, tlacitko.ContextMenuStrip.Items.Count)
+                tlacitko.ContextMenuStrip.Items(1).PerformClick()
+                Assert.Equal(2, vybrano)
+                tlacitko.ContextMenuStrip.Close()
+                form.Close()
+            End Sub)
     End Sub
 End Class

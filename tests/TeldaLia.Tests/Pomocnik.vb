@@ -1,19 +1,48 @@
+Imports System.Collections
 Imports System.Reflection
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-''' <summary>Base of the test classes. WinForms would install its synchronisation context on the test
-''' thread when the first control is made, and xunit's continuations posted there wait for a message
-''' loop that never runs; under Mono the run then hangs at random.</summary>
-Public MustInherit Class TestOken
-    Shared Sub New()
-        WindowsFormsSynchronizationContext.AutoInstall = False
-    End Sub
-End Class
-
 ''' <summary>Reaches the library's Friend and Private members the way the tests need them.</summary>
 Module Pomocnik
     Private Const Vse As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
+    Private ReadOnly Fronta As New Concurrent.BlockingCollection(Of Action)
+    Private ReadOnly Vlakno As Threading.Thread = SpustVlakno()
+
+    Private Function SpustVlakno() As Threading.Thread
+        Dim vlakno As New Threading.Thread(Sub()
+                                               For Each akce As Action In Fronta.GetConsumingEnumerable()
+                                                   akce()
+                                               Next
+                                           End Sub) With {.IsBackground = True}
+        vlakno.SetApartmentState(Threading.ApartmentState.STA)
+        vlakno.Start()
+        Return vlakno
+    End Function
+
+    ''' <summary>Runs a test on the one thread that holds all controls: xunit moves tests between
+    ''' threads, and Mono's Windows Forms with its X11 and GDI+ libraries then hang or crash at
+    ''' random.</summary>
+    Sub NaVlakne(ByVal test As Action)
+        Dim chyba As Exception = Nothing
+        Using hotovo As New Threading.ManualResetEventSlim
+            Fronta.Add(Sub()
+                           Try
+                               test()
+                               ' Graphics the controls leave undisposed are finalized here, while no
+                               ' control draws: Mono's finalizer otherwise deadlocks with drawing.
+                               GC.Collect()
+                               GC.WaitForPendingFinalizers()
+                           Catch ex As Exception
+                               chyba = ex
+                           Finally
+                               hotovo.Set()
+                           End Try
+                       End Sub)
+            hotovo.Wait()
+        End Using
+        If chyba IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(chyba).Throw()
+    End Sub
 
     ''' <summary>A field or property of the object, public or not.</summary>
     Function Clen(ByVal objekt As Object, ByVal jmeno As String) As Object
