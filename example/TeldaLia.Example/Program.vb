@@ -80,6 +80,7 @@ Module Program
             seznam.cmbNovaPolozka.AddItem(mesto, seznam.cmbNovaPolozka.CountItems() + 1)
         Next
         AddHandler seznam.PolozkyAktualizovany, Sub(s) Vypis("SeznamId", String.Join(",", seznam.SeznamId))
+        AddHandler seznam.cmbNovaPolozka.KeyDown, Sub(s, e) If e.KeyCode = Keys.Enter Then seznam.ReakcePoOdentrovani()
 
         Dim tlacitko = Pridej("DropdownButton", New Button With {.Text = "Uložit", .Width = 120})
         DropdownButton.Init(tlacitko, Sub(b) Vypis("DropdownButton", "tlačítko"), Sub(b, text, hodnota) Vypis("DropdownButton", text), True)

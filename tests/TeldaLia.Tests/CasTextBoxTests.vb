@@ -45,10 +45,6 @@ Public Class CasTextBoxTests
 End Class
 
 Public Class CasTextBoxRuleTests
-    Private Shared Function Pole(ByVal cas As CasTextBox, ByVal jmeno As String) As TextBox
-        Return CType(Clen(cas, jmeno), TextBox)
-    End Function
-
     <Fact>
     Public Sub J3_TypingHoursAndMinutesGivesCas()
         NaVlakne(

@@ -1,8 +1,4 @@
 Public Class DatumTextBoxTests
-    Private Shared Function Pole(ByVal datum As DatumTextBox, ByVal jmeno As String) As TextBox
-        Return CType(Clen(datum, jmeno), TextBox)
-    End Function
-
     <Fact>
     Public Sub J1_TypingDayMonthYearGivesDatum()
         NaVlakne(

@@ -90,6 +90,11 @@ Module Pomocnik
         Return Nothing
     End Function
 
+    ''' <summary>An inner text box of the control, by name.</summary>
+    Function Pole(ByVal prvek As Control, ByVal jmeno As String) As TextBox
+        Return CType(Clen(prvek, jmeno), TextBox)
+    End Function
+
     Function Mys(ByVal x As Integer, ByVal y As Integer) As MouseEventArgs
         Return New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)
     End Function
