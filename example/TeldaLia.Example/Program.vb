@@ -49,7 +49,7 @@ Module Program
         Dim evropa As TreeNode = TreeViewEx.PridejNode(strom.Tree, Nothing, "Evropa", 1)
         TreeViewEx.PridejNode(strom.Tree, evropa, "Praha", 2)
         TreeViewEx.PridejNode(strom.Tree, evropa, "Brno", 3)
-        AddHandler strom.TextChanged, Sub() Vypis("Strom", strom.Text & " [" & strom.SeznamId & "]")
+        AddHandler strom.TextChanged, Sub() Vypis("Strom", strom.Text & " [" & strom.Values & "]")
 
         ' The seeker lies under its combo box, which leaves it room for the search button.
         Dim mesta As New TELDALINComboBox With {.Width = 250}
