@@ -148,7 +148,7 @@ Partial Class frmDatumComboBox
         Me.lblDen42.Location = New System.Drawing.Point(110, 94)
         Me.lblDen42.Name = "lblDen42"
         Me.lblDen42.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen42.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen42.Size = New System.Drawing.Size(17, 14)
         Me.lblDen42.TabIndex = 51
         Me.lblDen42.Tag = "42"
         Me.lblDen42.Text = "31"
@@ -163,7 +163,7 @@ Partial Class frmDatumComboBox
         Me.lblDen41.Location = New System.Drawing.Point(92, 94)
         Me.lblDen41.Name = "lblDen41"
         Me.lblDen41.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen41.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen41.Size = New System.Drawing.Size(17, 14)
         Me.lblDen41.TabIndex = 50
         Me.lblDen41.Tag = "41"
         Me.lblDen41.Text = "31"
@@ -178,7 +178,7 @@ Partial Class frmDatumComboBox
         Me.lblDen40.Location = New System.Drawing.Point(74, 94)
         Me.lblDen40.Name = "lblDen40"
         Me.lblDen40.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen40.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen40.Size = New System.Drawing.Size(17, 14)
         Me.lblDen40.TabIndex = 49
         Me.lblDen40.Tag = "40"
         Me.lblDen40.Text = "31"
@@ -193,7 +193,7 @@ Partial Class frmDatumComboBox
         Me.lblDen39.Location = New System.Drawing.Point(56, 94)
         Me.lblDen39.Name = "lblDen39"
         Me.lblDen39.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen39.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen39.Size = New System.Drawing.Size(17, 14)
         Me.lblDen39.TabIndex = 48
         Me.lblDen39.Tag = "39"
         Me.lblDen39.Text = "31"
@@ -208,7 +208,7 @@ Partial Class frmDatumComboBox
         Me.lblDen38.Location = New System.Drawing.Point(38, 94)
         Me.lblDen38.Name = "lblDen38"
         Me.lblDen38.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen38.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen38.Size = New System.Drawing.Size(17, 14)
         Me.lblDen38.TabIndex = 47
         Me.lblDen38.Tag = "38"
         Me.lblDen38.Text = "31"
@@ -223,7 +223,7 @@ Partial Class frmDatumComboBox
         Me.lblDen37.Location = New System.Drawing.Point(20, 94)
         Me.lblDen37.Name = "lblDen37"
         Me.lblDen37.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen37.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen37.Size = New System.Drawing.Size(17, 14)
         Me.lblDen37.TabIndex = 46
         Me.lblDen37.Tag = "37"
         Me.lblDen37.Text = "31"
@@ -238,7 +238,7 @@ Partial Class frmDatumComboBox
         Me.lblDen36.Location = New System.Drawing.Point(2, 94)
         Me.lblDen36.Name = "lblDen36"
         Me.lblDen36.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen36.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen36.Size = New System.Drawing.Size(17, 14)
         Me.lblDen36.TabIndex = 45
         Me.lblDen36.Tag = "36"
         Me.lblDen36.Text = "31"
@@ -253,7 +253,7 @@ Partial Class frmDatumComboBox
         Me.lblDen35.Location = New System.Drawing.Point(110, 80)
         Me.lblDen35.Name = "lblDen35"
         Me.lblDen35.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen35.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen35.Size = New System.Drawing.Size(17, 14)
         Me.lblDen35.TabIndex = 44
         Me.lblDen35.Tag = "35"
         Me.lblDen35.Text = "31"
@@ -268,7 +268,7 @@ Partial Class frmDatumComboBox
         Me.lblDen34.Location = New System.Drawing.Point(92, 80)
         Me.lblDen34.Name = "lblDen34"
         Me.lblDen34.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen34.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen34.Size = New System.Drawing.Size(17, 14)
         Me.lblDen34.TabIndex = 43
         Me.lblDen34.Tag = "34"
         Me.lblDen34.Text = "31"
@@ -283,7 +283,7 @@ Partial Class frmDatumComboBox
         Me.lblDen33.Location = New System.Drawing.Point(74, 80)
         Me.lblDen33.Name = "lblDen33"
         Me.lblDen33.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen33.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen33.Size = New System.Drawing.Size(17, 14)
         Me.lblDen33.TabIndex = 42
         Me.lblDen33.Tag = "33"
         Me.lblDen33.Text = "31"
@@ -298,7 +298,7 @@ Partial Class frmDatumComboBox
         Me.lblDen32.Location = New System.Drawing.Point(56, 80)
         Me.lblDen32.Name = "lblDen32"
         Me.lblDen32.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen32.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen32.Size = New System.Drawing.Size(17, 14)
         Me.lblDen32.TabIndex = 41
         Me.lblDen32.Tag = "32"
         Me.lblDen32.Text = "31"
@@ -313,7 +313,7 @@ Partial Class frmDatumComboBox
         Me.lblDen31.Location = New System.Drawing.Point(38, 80)
         Me.lblDen31.Name = "lblDen31"
         Me.lblDen31.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen31.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen31.Size = New System.Drawing.Size(17, 14)
         Me.lblDen31.TabIndex = 40
         Me.lblDen31.Tag = "31"
         Me.lblDen31.Text = "31"
@@ -328,7 +328,7 @@ Partial Class frmDatumComboBox
         Me.lblDen30.Location = New System.Drawing.Point(20, 80)
         Me.lblDen30.Name = "lblDen30"
         Me.lblDen30.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen30.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen30.Size = New System.Drawing.Size(17, 14)
         Me.lblDen30.TabIndex = 39
         Me.lblDen30.Tag = "30"
         Me.lblDen30.Text = "31"
@@ -343,7 +343,7 @@ Partial Class frmDatumComboBox
         Me.lblDen29.Location = New System.Drawing.Point(2, 80)
         Me.lblDen29.Name = "lblDen29"
         Me.lblDen29.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen29.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen29.Size = New System.Drawing.Size(17, 14)
         Me.lblDen29.TabIndex = 38
         Me.lblDen29.Tag = "29"
         Me.lblDen29.Text = "31"
@@ -358,7 +358,7 @@ Partial Class frmDatumComboBox
         Me.lblDen28.Location = New System.Drawing.Point(110, 66)
         Me.lblDen28.Name = "lblDen28"
         Me.lblDen28.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen28.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen28.Size = New System.Drawing.Size(17, 14)
         Me.lblDen28.TabIndex = 37
         Me.lblDen28.Tag = "28"
         Me.lblDen28.Text = "31"
@@ -373,7 +373,7 @@ Partial Class frmDatumComboBox
         Me.lblDen27.Location = New System.Drawing.Point(92, 66)
         Me.lblDen27.Name = "lblDen27"
         Me.lblDen27.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen27.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen27.Size = New System.Drawing.Size(17, 14)
         Me.lblDen27.TabIndex = 36
         Me.lblDen27.Tag = "27"
         Me.lblDen27.Text = "31"
@@ -388,7 +388,7 @@ Partial Class frmDatumComboBox
         Me.lblDen26.Location = New System.Drawing.Point(74, 66)
         Me.lblDen26.Name = "lblDen26"
         Me.lblDen26.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen26.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen26.Size = New System.Drawing.Size(17, 14)
         Me.lblDen26.TabIndex = 35
         Me.lblDen26.Tag = "26"
         Me.lblDen26.Text = "31"
@@ -403,7 +403,7 @@ Partial Class frmDatumComboBox
         Me.lblDen25.Location = New System.Drawing.Point(56, 66)
         Me.lblDen25.Name = "lblDen25"
         Me.lblDen25.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen25.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen25.Size = New System.Drawing.Size(17, 14)
         Me.lblDen25.TabIndex = 34
         Me.lblDen25.Tag = "25"
         Me.lblDen25.Text = "31"
@@ -418,7 +418,7 @@ Partial Class frmDatumComboBox
         Me.lblDen24.Location = New System.Drawing.Point(38, 66)
         Me.lblDen24.Name = "lblDen24"
         Me.lblDen24.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen24.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen24.Size = New System.Drawing.Size(17, 14)
         Me.lblDen24.TabIndex = 33
         Me.lblDen24.Tag = "24"
         Me.lblDen24.Text = "31"
@@ -433,7 +433,7 @@ Partial Class frmDatumComboBox
         Me.lblDen23.Location = New System.Drawing.Point(20, 66)
         Me.lblDen23.Name = "lblDen23"
         Me.lblDen23.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen23.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen23.Size = New System.Drawing.Size(17, 14)
         Me.lblDen23.TabIndex = 32
         Me.lblDen23.Tag = "23"
         Me.lblDen23.Text = "31"
@@ -448,7 +448,7 @@ Partial Class frmDatumComboBox
         Me.lblDen22.Location = New System.Drawing.Point(2, 66)
         Me.lblDen22.Name = "lblDen22"
         Me.lblDen22.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen22.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen22.Size = New System.Drawing.Size(17, 14)
         Me.lblDen22.TabIndex = 31
         Me.lblDen22.Tag = "22"
         Me.lblDen22.Text = "31"
@@ -463,7 +463,7 @@ Partial Class frmDatumComboBox
         Me.lblDen21.Location = New System.Drawing.Point(110, 52)
         Me.lblDen21.Name = "lblDen21"
         Me.lblDen21.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen21.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen21.Size = New System.Drawing.Size(17, 14)
         Me.lblDen21.TabIndex = 30
         Me.lblDen21.Tag = "21"
         Me.lblDen21.Text = "31"
@@ -478,7 +478,7 @@ Partial Class frmDatumComboBox
         Me.lblDen20.Location = New System.Drawing.Point(92, 52)
         Me.lblDen20.Name = "lblDen20"
         Me.lblDen20.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen20.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen20.Size = New System.Drawing.Size(17, 14)
         Me.lblDen20.TabIndex = 29
         Me.lblDen20.Tag = "20"
         Me.lblDen20.Text = "31"
@@ -493,7 +493,7 @@ Partial Class frmDatumComboBox
         Me.lblDen19.Location = New System.Drawing.Point(74, 52)
         Me.lblDen19.Name = "lblDen19"
         Me.lblDen19.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen19.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen19.Size = New System.Drawing.Size(17, 14)
         Me.lblDen19.TabIndex = 28
         Me.lblDen19.Tag = "19"
         Me.lblDen19.Text = "31"
@@ -508,7 +508,7 @@ Partial Class frmDatumComboBox
         Me.lblDen18.Location = New System.Drawing.Point(56, 52)
         Me.lblDen18.Name = "lblDen18"
         Me.lblDen18.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen18.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen18.Size = New System.Drawing.Size(17, 14)
         Me.lblDen18.TabIndex = 27
         Me.lblDen18.Tag = "18"
         Me.lblDen18.Text = "31"
@@ -523,7 +523,7 @@ Partial Class frmDatumComboBox
         Me.lblDen17.Location = New System.Drawing.Point(38, 52)
         Me.lblDen17.Name = "lblDen17"
         Me.lblDen17.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen17.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen17.Size = New System.Drawing.Size(17, 14)
         Me.lblDen17.TabIndex = 26
         Me.lblDen17.Tag = "17"
         Me.lblDen17.Text = "31"
@@ -538,7 +538,7 @@ Partial Class frmDatumComboBox
         Me.lblDen16.Location = New System.Drawing.Point(20, 52)
         Me.lblDen16.Name = "lblDen16"
         Me.lblDen16.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen16.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen16.Size = New System.Drawing.Size(17, 14)
         Me.lblDen16.TabIndex = 25
         Me.lblDen16.Tag = "16"
         Me.lblDen16.Text = "31"
@@ -553,7 +553,7 @@ Partial Class frmDatumComboBox
         Me.lblDen15.Location = New System.Drawing.Point(2, 52)
         Me.lblDen15.Name = "lblDen15"
         Me.lblDen15.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen15.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen15.Size = New System.Drawing.Size(17, 14)
         Me.lblDen15.TabIndex = 24
         Me.lblDen15.Tag = "15"
         Me.lblDen15.Text = "31"
@@ -568,7 +568,7 @@ Partial Class frmDatumComboBox
         Me.lblDen14.Location = New System.Drawing.Point(110, 38)
         Me.lblDen14.Name = "lblDen14"
         Me.lblDen14.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen14.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen14.Size = New System.Drawing.Size(17, 14)
         Me.lblDen14.TabIndex = 23
         Me.lblDen14.Tag = "14"
         Me.lblDen14.Text = "31"
@@ -583,7 +583,7 @@ Partial Class frmDatumComboBox
         Me.lblDen13.Location = New System.Drawing.Point(92, 38)
         Me.lblDen13.Name = "lblDen13"
         Me.lblDen13.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen13.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen13.Size = New System.Drawing.Size(17, 14)
         Me.lblDen13.TabIndex = 22
         Me.lblDen13.Tag = "13"
         Me.lblDen13.Text = "31"
@@ -598,7 +598,7 @@ Partial Class frmDatumComboBox
         Me.lblDen12.Location = New System.Drawing.Point(74, 38)
         Me.lblDen12.Name = "lblDen12"
         Me.lblDen12.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen12.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen12.Size = New System.Drawing.Size(17, 14)
         Me.lblDen12.TabIndex = 21
         Me.lblDen12.Tag = "12"
         Me.lblDen12.Text = "31"
@@ -613,7 +613,7 @@ Partial Class frmDatumComboBox
         Me.lblDen11.Location = New System.Drawing.Point(56, 38)
         Me.lblDen11.Name = "lblDen11"
         Me.lblDen11.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen11.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen11.Size = New System.Drawing.Size(17, 14)
         Me.lblDen11.TabIndex = 20
         Me.lblDen11.Tag = "11"
         Me.lblDen11.Text = "31"
@@ -628,7 +628,7 @@ Partial Class frmDatumComboBox
         Me.lblDen10.Location = New System.Drawing.Point(38, 38)
         Me.lblDen10.Name = "lblDen10"
         Me.lblDen10.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen10.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen10.Size = New System.Drawing.Size(17, 14)
         Me.lblDen10.TabIndex = 19
         Me.lblDen10.Tag = "10"
         Me.lblDen10.Text = "31"
@@ -643,7 +643,7 @@ Partial Class frmDatumComboBox
         Me.lblDen9.Location = New System.Drawing.Point(20, 38)
         Me.lblDen9.Name = "lblDen9"
         Me.lblDen9.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen9.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen9.Size = New System.Drawing.Size(17, 14)
         Me.lblDen9.TabIndex = 18
         Me.lblDen9.Tag = "9"
         Me.lblDen9.Text = "31"
@@ -658,7 +658,7 @@ Partial Class frmDatumComboBox
         Me.lblDen8.Location = New System.Drawing.Point(2, 38)
         Me.lblDen8.Name = "lblDen8"
         Me.lblDen8.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen8.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen8.Size = New System.Drawing.Size(17, 14)
         Me.lblDen8.TabIndex = 17
         Me.lblDen8.Tag = "8"
         Me.lblDen8.Text = "31"
@@ -673,7 +673,7 @@ Partial Class frmDatumComboBox
         Me.lblDen7.Location = New System.Drawing.Point(110, 24)
         Me.lblDen7.Name = "lblDen7"
         Me.lblDen7.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen7.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen7.Size = New System.Drawing.Size(17, 14)
         Me.lblDen7.TabIndex = 16
         Me.lblDen7.Tag = "7"
         Me.lblDen7.Text = "31"
@@ -688,7 +688,7 @@ Partial Class frmDatumComboBox
         Me.lblDen6.Location = New System.Drawing.Point(92, 24)
         Me.lblDen6.Name = "lblDen6"
         Me.lblDen6.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen6.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen6.Size = New System.Drawing.Size(17, 14)
         Me.lblDen6.TabIndex = 15
         Me.lblDen6.Tag = "6"
         Me.lblDen6.Text = "31"
@@ -703,7 +703,7 @@ Partial Class frmDatumComboBox
         Me.lblDen5.Location = New System.Drawing.Point(74, 24)
         Me.lblDen5.Name = "lblDen5"
         Me.lblDen5.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen5.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen5.Size = New System.Drawing.Size(17, 14)
         Me.lblDen5.TabIndex = 14
         Me.lblDen5.Tag = "5"
         Me.lblDen5.Text = "31"
@@ -718,7 +718,7 @@ Partial Class frmDatumComboBox
         Me.lblDen4.Location = New System.Drawing.Point(56, 24)
         Me.lblDen4.Name = "lblDen4"
         Me.lblDen4.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen4.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen4.Size = New System.Drawing.Size(17, 14)
         Me.lblDen4.TabIndex = 13
         Me.lblDen4.Tag = "4"
         Me.lblDen4.Text = "31"
@@ -733,7 +733,7 @@ Partial Class frmDatumComboBox
         Me.lblDen3.Location = New System.Drawing.Point(38, 24)
         Me.lblDen3.Name = "lblDen3"
         Me.lblDen3.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen3.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen3.Size = New System.Drawing.Size(17, 14)
         Me.lblDen3.TabIndex = 12
         Me.lblDen3.Tag = "3"
         Me.lblDen3.Text = "31"
@@ -748,7 +748,7 @@ Partial Class frmDatumComboBox
         Me.lblDen2.Location = New System.Drawing.Point(20, 24)
         Me.lblDen2.Name = "lblDen2"
         Me.lblDen2.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen2.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen2.Size = New System.Drawing.Size(17, 14)
         Me.lblDen2.TabIndex = 11
         Me.lblDen2.Tag = "2"
         Me.lblDen2.Text = "31"
@@ -763,7 +763,7 @@ Partial Class frmDatumComboBox
         Me.lblDen1.Location = New System.Drawing.Point(2, 24)
         Me.lblDen1.Name = "lblDen1"
         Me.lblDen1.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDen1.Size = New System.Drawing.Size(17, 13)
+        Me.lblDen1.Size = New System.Drawing.Size(17, 14)
         Me.lblDen1.TabIndex = 10
         Me.lblDen1.Tag = "1"
         Me.lblDen1.Text = "31"
