@@ -13,6 +13,7 @@ Public Class DropdownButton
    Private Shared _DrpEnabled As New Dictionary(Of Button, Boolean)
    Private Shared _Brushes As New Dictionary(Of Color, Brush)
    Private Shared _Ignore_TextChanged As Boolean = False
+   Private Shared _MouseDown As New Dictionary(Of Button, MouseEventArgs)
 
    ''' <summary>
    ''' Every other member reads the dictionaries by button, so it throws KeyNotFoundException for a
@@ -30,6 +31,7 @@ Public Class DropdownButton
       ' requested.
       _DrpEnabled(fo_Btn) = False
       AddHandler fo_Btn.Click, AddressOf _Click
+      AddHandler fo_Btn.MouseDown, AddressOf _MouseDownHandler
       AddHandler fo_Btn.TextChanged, AddressOf _TextChanged
       DropdownEnabled(fo_Btn) = fl_DropdownInitiallyEnabled
    End Sub
@@ -95,8 +97,16 @@ Public Class DropdownButton
       e.Graphics.DrawLine(Skinovani.Pero("SystemColors.ActiveBorder"), fo_Btn.Width - 3 - _DropdownWidth, 3, fo_Btn.Width - 3 - _DropdownWidth, fo_Btn.Height - 4)
    End Sub
 
+   Private Shared Sub _MouseDownHandler(ByVal sender As Object, ByVal e As MouseEventArgs)
+      _MouseDown(CType(sender, Button)) = e
+   End Sub
+
    Private Shared Sub _Click(ByVal sender As Object, ByVal e As EventArgs)
       Dim fo_Btn As Button = sender
+      ' Mono raises a mouse click with plain EventArgs; the press that started it stands in.
+      Dim lo_Stisk As MouseEventArgs = Nothing
+      If _MouseDown.TryGetValue(fo_Btn, lo_Stisk) Then _MouseDown.Remove(fo_Btn)
+      If Not TypeOf e Is MouseEventArgs AndAlso lo_Stisk IsNot Nothing Then e = lo_Stisk
       If DropdownEnabled(fo_Btn) Then
          ' Keyboard clicks and PerformClick pass plain EventArgs, so they always run the normal
          ' action.

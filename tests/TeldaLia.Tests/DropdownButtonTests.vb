@@ -16,7 +16,12 @@ Public Class DropdownButtonTests
                 End Using
                 ' The 9 px arrow is centred in the 17 px zone at the right: its top row spans x 85 to 93.
                 Assert.Equal(Color.Black.ToArgb(), obraz.GetPixel(89, 10).ToArgb())
-                Zavolej(GetType(DropdownButton), "_Click", tlacitko, Mys(90, 10))
+                ' A key or PerformClick runs the button's own action.
+                tlacitko.PerformClick()
+                Assert.Equal("tlačítko", vybrano)
+                ' Mono raises a mouse click with plain EventArgs: the press on the arrow decides.
+                Zavolej(GetType(DropdownButton), "_MouseDownHandler", tlacitko, Mys(90, 10))
+                tlacitko.PerformClick()
                 Assert.Equal(2, tlacitko.ContextMenuStrip.Items.Count)
                 tlacitko.ContextMenuStrip.Items(1).PerformClick()
                 Assert.Equal(2, vybrano)
