@@ -374,5 +374,7 @@ Inherits System.Windows.Forms.UserControl
         Dim lo_graph As System.Drawing.Graphics = Me.CreateGraphics()
         ' Also draws straight to the screen, so changes show without waiting for a Paint message.
         lo_graph.DrawImage(mo_bitmap, 0, 0)
+        ' Disposing flushes it; under Mono nothing shows before that.
+        lo_graph.Dispose()
     End Sub
 End Class
