@@ -58,7 +58,7 @@ Partial Class CasTextBox
         Me.lblMinuty.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.lblMinuty.Location = New System.Drawing.Point(37, 4)
         Me.lblMinuty.Name = "lblMinuty"
-        Me.lblMinuty.Size = New System.Drawing.Size(49, 11)
+        Me.lblMinuty.Size = New System.Drawing.Size(49, 14)
         Me.lblMinuty.TabIndex = 19
         Me.lblMinuty.Text = ":"
         Try
@@ -95,7 +95,7 @@ Partial Class CasTextBox
         Me.lblHodiny.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.lblHodiny.Location = New System.Drawing.Point(18, 4)
         Me.lblHodiny.Name = "lblHodiny"
-        Me.lblHodiny.Size = New System.Drawing.Size(3, 11)
+        Me.lblHodiny.Size = New System.Drawing.Size(3, 14)
         Me.lblHodiny.TabIndex = 17
         Me.lblHodiny.Text = ":"
         '

@@ -78,7 +78,7 @@ Partial Public Class DatumTextBox
         Me.lblDen.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.lblDen.Location = New System.Drawing.Point(18, 4)
         Me.lblDen.Name = "lblDen"
-        Me.lblDen.Size = New System.Drawing.Size(3, 11)
+        Me.lblDen.Size = New System.Drawing.Size(3, 14)
         Me.lblDen.TabIndex = 10
         Me.lblDen.Text = "."
         '
@@ -90,7 +90,7 @@ Partial Public Class DatumTextBox
         Me.lblMesic.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.lblMesic.Location = New System.Drawing.Point(37, 4)
         Me.lblMesic.Name = "lblMesic"
-        Me.lblMesic.Size = New System.Drawing.Size(70, 11)
+        Me.lblMesic.Size = New System.Drawing.Size(70, 14)
         Me.lblMesic.TabIndex = 12
         Me.lblMesic.Text = "."
         '
