@@ -124,9 +124,10 @@ Public Class DataGridViewSeeker
         Dim fc_K As String
         '
         ' Ošetøení v pøípadì multiline :
-        If fc_Text.Contains(vbCrLf) Then
-            ' AcceptsReturn makes Enter insert vbCrLf, which confirms the search: Reset clears the
-            ' text, re-running this handler with empty text, then SeekerEntruje is raised.
+        If fc_Text.Contains(vbLf) Then
+            ' AcceptsReturn makes Enter insert a line break (vbCrLf, or vbLf under Mono), which
+            ' confirms the search: Reset clears the text, re-running this handler with empty text,
+            ' then SeekerEntruje is raised.
             Me.Reset()
             '
             RaiseEvent SeekerEntruje()

@@ -106,8 +106,8 @@ Partial Public Class ListViewSeeker
         Dim lc_Find As String = txtFind.Text.ToUpper
 
         ' The box is multiline and accepts Return, so Enter arrives here as a line break in the
-        ' text. It is treated as Enter and never used as search text.
-        If lc_Find.Contains(vbCrLf) Then
+        ' text (vbCrLf, or vbLf under Mono). It is treated as Enter and never used as search text.
+        If lc_Find.Contains(vbLf) Then
             Reset()
             RaiseEvent SeekerEntruje()
             Exit Sub

@@ -95,6 +95,11 @@ Module Pomocnik
         Return CType(Clen(prvek, jmeno), TextBox)
     End Function
 
+    ''' <summary>Hands the control a window message, as the windowing system does.</summary>
+    Sub Zprava(ByVal prvek As Control, ByVal zprava As Integer, ByVal wParam As Integer, ByVal lParam As Integer)
+        Zavolej(prvek, "WndProc", Message.Create(prvek.Handle, zprava, New IntPtr(wParam), New IntPtr(lParam)))
+    End Sub
+
     Function Mys(ByVal x As Integer, ByVal y As Integer) As MouseEventArgs
         Return New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)
     End Function

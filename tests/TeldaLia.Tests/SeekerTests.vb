@@ -12,8 +12,6 @@ Public Class SeekerTests
                 Dim mrizka As New DataGridView With {.DataSource = tabulka, .AllowUserToAddRows = False}
                 Dim hledani As New DataGridViewSeeker With {.Grid = mrizka, .GridColumn1 = "Nazev", .GridColumn2 = "Kod"}
                 Dim form As Form = Formular(mrizka, hledani)
-                Dim potvrzeno As Boolean = False
-                AddHandler hledani.SeekerEntruje, Sub() potvrzeno = True
                 hledani.StartSeeking("BE")
                 Assert.Equal(3, mrizka.CurrentCell.RowIndex)
                 ' "S" is only a code: the second column is searched when the first misses.
@@ -23,9 +21,37 @@ Public Class SeekerTests
                 Assert.Equal(0, mrizka.CurrentCell.RowIndex)
                 Zavolej(hledani, "txtFind_KeyDown", hledani.txtFind, New KeyEventArgs(Keys.Down))
                 Assert.Equal(1, mrizka.CurrentCell.RowIndex)
-                hledani.txtFind.Text = "r" & vbCrLf
-                Assert.True(potvrzeno)
-                Assert.Equal("", hledani.txtFind.Text)
+                form.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EnterInGridAndListSeekersConfirmsAndKeepsTheRow()
+        NaVlakne(
+            Sub()
+                Dim tabulka As New DataTable
+                tabulka.Columns.Add("Nazev")
+                tabulka.Rows.Add("Praha") : tabulka.Rows.Add("Brno")
+                Dim mrizka As New DataGridView With {.DataSource = tabulka, .AllowUserToAddRows = False}
+                Dim pohled As New ListView With {.View = View.List}
+                pohled.Items.Add("Praha") : pohled.Items.Add("Brno")
+                Dim hledaniMrizky As New DataGridViewSeeker With {.Grid = mrizka, .GridColumn1 = "Nazev"}
+                Dim hledaniPohledu As New ListViewSeeker With {.LV = pohled}
+                Dim form As Form = Formular(mrizka, hledaniMrizky, pohled, hledaniPohledu)
+                Dim potvrzeno As Integer = 0
+                AddHandler hledaniMrizky.SeekerEntruje, Sub() potvrzeno += 1
+                AddHandler hledaniPohledu.SeekerEntruje, Sub() potvrzeno += 1
+                For Each pole As TextBox In {hledaniMrizky.txtFind, hledaniPohledu.txtFind}
+                    pole.Text = "brno"
+                    ' Enter as the windowing system hands it to the box: Mono inserts only vbLf.
+                    pole.Focus()
+                    Zprava(pole, &H100, Keys.Enter, 0)
+                    Zprava(pole, &H102, 13, 0)
+                    Assert.Equal("", pole.Text)
+                Next
+                Assert.Equal(2, potvrzeno)
+                Assert.Equal(1, mrizka.CurrentCell.RowIndex)
+                Assert.True(pohled.Items(1).Selected)
                 form.Close()
             End Sub)
     End Sub
