@@ -251,7 +251,11 @@ Public Class NadrzTextBox
         End If
     End Sub
 
-    Private Sub Stav_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtStav.MouseWheel, pnlPalivomer.MouseWheel, pnlStav.MouseWheel, lblJednotky.MouseWheel
+    ''' <summary>
+    ''' txtStav is not listed: its parent pnlStav gets each of its notches passed on, and handling
+    ''' both stepped twice per notch.
+    ''' </summary>
+    Private Sub Stav_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pnlPalivomer.MouseWheel, pnlStav.MouseWheel, lblJednotky.MouseWheel
         If ml_ignoreMouseWheel Then Return
         If e.Delta < 0 Then
             ' One step per 120 units of delta. Convert.ToInt32 rounds half to even, so a delta of
@@ -307,7 +311,11 @@ Public Class NadrzTextBox
         End Try
     End Sub
 
-    Private Sub NadrzTextBox_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+    ''' <summary>
+    ''' Also run on Layout: Resize comes before the children are scaled for the font, which would
+    ''' then move them a second time, past the right edge.
+    ''' </summary>
+    Private Sub NadrzTextBox_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize, MyBase.Layout
         SuspendLayout()
         Try
             ' Laid out right to left: units 5 px from the right edge, the number panel directly

@@ -11,8 +11,9 @@ Public Class NadrzTextBoxTests
                 pole.SelectedText = "4"
                 pole.SelectedText = "x"
                 Assert.Equal("4", nadrz.StavString)
-                Zavolej(nadrz, "Stav_MouseWheel", pole, New MouseEventArgs(MouseButtons.None, 0, 0, 0, 240))
-                Assert.Equal(6.0, nadrz.StavFloat)
+                ' One notch up over the text box, which passes it on to its parent panel.
+                Zprava(pole, &H20A, 120 << 16, 0)
+                Assert.Equal(5.0, nadrz.StavFloat)
                 Dim x0 As Integer = Clen(nadrz, "mn_x0"), x100 As Integer = Clen(nadrz, "mn_x100")
                 Dim palivomer As Control = Clen(nadrz, "pnlPalivomer")
                 Zavolej(nadrz, "pnlPalivomer_MouseUp", palivomer, Mys((x0 + x100) \ 2, 5))
@@ -23,6 +24,21 @@ Public Class NadrzTextBoxTests
                 Zavolej(nadrz, "pnlPalivomer_MouseUp", palivomer, Mys(x100 + 20, 5))
                 Assert.Equal(60.0, nadrz.StavFloat)
                 Assert.True(zmen >= 4)
+                form.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ArrowsAndUnitsLieInsideTheShownControl()
+        NaVlakne(
+            Sub()
+                Dim nadrz As New NadrzTextBox With {.Kapacita = 60}
+                Dim form As Form = Formular(nadrz)
+                For Each cast As String In {"imgUp", "imgDown", "lblJednotky"}
+                    Dim prvek As Control = Clen(nadrz, cast)
+                    Dim misto As Rectangle = nadrz.RectangleToClient(prvek.RectangleToScreen(prvek.ClientRectangle))
+                    Assert.True(nadrz.ClientRectangle.Contains(misto), cast & " " & misto.ToString())
+                Next
                 form.Close()
             End Sub)
     End Sub
