@@ -32,6 +32,7 @@ Public Class DropdownButton
       _DrpEnabled(fo_Btn) = False
       AddHandler fo_Btn.Click, AddressOf _Click
       AddHandler fo_Btn.MouseDown, AddressOf _MouseDownHandler
+      AddHandler fo_Btn.MouseUp, AddressOf _MouseUpHandler
       AddHandler fo_Btn.TextChanged, AddressOf _TextChanged
       DropdownEnabled(fo_Btn) = fl_DropdownInitiallyEnabled
    End Sub
@@ -99,6 +100,14 @@ Public Class DropdownButton
 
    Private Shared Sub _MouseDownHandler(ByVal sender As Object, ByVal e As MouseEventArgs)
       _MouseDown(CType(sender, Button)) = e
+   End Sub
+
+   ''' <summary>
+   ''' The click that a press starts comes before its MouseUp. A press released off the button
+   ''' starts no click, and a later keyboard click must not find it.
+   ''' </summary>
+   Private Shared Sub _MouseUpHandler(ByVal sender As Object, ByVal e As MouseEventArgs)
+      _MouseDown.Remove(CType(sender, Button))
    End Sub
 
    Private Shared Sub _Click(ByVal sender As Object, ByVal e As EventArgs)

@@ -29,4 +29,21 @@ Public Class DropdownButtonTests
                 form.Close()
             End Sub)
     End Sub
+
+    <Fact>
+    Public Sub PressReleasedOffTheButtonLeavesKeyboardClickNormal()
+        NaVlakne(
+            Sub()
+                Dim tlacitko As New Button With {.Text = "Uložit", .Width = 100, .Height = 24}
+                Dim form As Form = Formular(tlacitko)
+                Dim vybrano As String = ""
+                DropdownButton.Init(tlacitko, Sub(b) vybrano &= "tlačítko", Sub(b, text, hodnota) vybrano &= "šipka", True)
+                ' Pressed on the arrow, released off the button: no click follows.
+                Zprava(tlacitko, &H201, 1, (10 << 16) Or 90)
+                Zprava(tlacitko, &H202, 0, (10 << 16) Or 300)
+                tlacitko.PerformClick()
+                Assert.Equal("tlačítko", vybrano)
+                form.Close()
+            End Sub)
+    End Sub
 End Class
