@@ -63,7 +63,8 @@ Public Module Skinovani
         End Get
     End Property
 
-    ''' <summary>The skin saved for this start by NastavSkinProPriste, else the default.</summary>
+    ''' <summary>The skin saved for this start by NastavSkinProPriste or NastavSkin, else the
+    ''' default.</summary>
     Public ReadOnly Property AktualniSkin As CSkin
         Get
             If _AktualniSkin Is Nothing Then
@@ -89,9 +90,11 @@ Public Module Skinovani
         End Using
     End Sub
 
-    ''' <summary>Makes the skin current now and applies it to the open forms.</summary>
+    ''' <summary>Makes the skin current now, applies it to the open forms and saves it, as
+    ''' NastavSkinProPriste does, so that the next start keeps it.</summary>
     Public Sub NastavSkin(ByVal skin As CSkin)
         _AktualniSkin = skin
+        NastavSkinProPriste(skin)
         For Each formular As Form In Application.OpenForms
             AplikujSkin(formular)
         Next

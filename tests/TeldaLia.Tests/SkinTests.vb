@@ -50,6 +50,10 @@ Public Class SkinTests
                     Next
                     ctrl.UlozVyber()
                     Assert.Equal("Tmavý", AktualniSkin.Nazev)
+                    ' The choice is also kept for the next start.
+                    Using klic As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\TELDALIN software\AUTOPLAN")
+                        Assert.Equal(AktualniSkin.Cesta, klic.GetValue("TeldalinLNG.Skin"))
+                    End Using
                     Assert.Equal(ColorTranslator.FromHtml("#3C3F41").ToArgb(), form.BackColor.ToArgb())
                 Finally
                     NastavSkin(puvodni)
