@@ -112,9 +112,10 @@ Public Class DropdownButton
 
    Private Shared Sub _Click(ByVal sender As Object, ByVal e As EventArgs)
       Dim fo_Btn As Button = sender
-      ' Mono raises a mouse click with plain EventArgs; the press that started it stands in.
+      ' Mono raises a mouse click with plain EventArgs; the press that started it stands in. It is
+      ' dropped on MouseUp, which follows the click.
       Dim lo_Stisk As MouseEventArgs = Nothing
-      If _MouseDown.TryGetValue(fo_Btn, lo_Stisk) Then _MouseDown.Remove(fo_Btn)
+      _MouseDown.TryGetValue(fo_Btn, lo_Stisk)
       If Not TypeOf e Is MouseEventArgs AndAlso lo_Stisk IsNot Nothing Then e = lo_Stisk
       If DropdownEnabled(fo_Btn) Then
          ' Keyboard clicks and PerformClick pass plain EventArgs, so they always run the normal
