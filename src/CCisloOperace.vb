@@ -65,11 +65,12 @@ Friend Class CCisloOperace
             mn_cislo = value
             Dim lc_delitel As Double = 1
             mn_pocetDesMist = 0
-            ' Finds how many decimals reproduce the value, e.g. 2.5 gives 1.
+            ' Finds how many decimals reproduce the value; the point counts too, so 2.5 gives 2.
             Do While mn_cislo <> Int(mn_cislo * lc_delitel) / lc_delitel
                 lc_delitel *= 10
                 mn_pocetDesMist += 1
             Loop
+            If mn_pocetDesMist > 0 Then mn_pocetDesMist += 1
         End Set
     End Property
 

@@ -284,16 +284,16 @@ Partial Public Class CMultiCheckBox
   Public Property BitsValue() As Integer
     Get
       ' Bit i stands for Items(i), matched by trimmed upper text. An Integer has room for at most
-      ' 31 item bits; beyond that the doubling leaves the Integer range. With items A, B, C, the
-      ' text "C; A" gives 1 Or 4 = 5.
+      ' 31 item bits, so later items have none. With items A, B, C, the text "C; A" gives 1 Or 4
+      ' = 5.
       Dim fh_pouzite As Dictionary(Of String, Object) = Me.UsedItems(True)
 
       Dim fn_vysledek As Integer = 0
-      Dim fn_koeficinet As Integer = 1
+      Dim fn_koeficinet As Long = 1
 
-      For fn_i As Integer = 0 To Me.Items.Count - 1
+      For fn_i As Integer = 0 To Math.Min(Me.Items.Count, 31) - 1
         If fh_pouzite.ContainsKey(Me.Items(fn_i).UpperText.Trim()) Then
-          fn_vysledek = fn_vysledek Or fn_koeficinet
+          fn_vysledek = fn_vysledek Or CInt(fn_koeficinet)
         End If
 
         fn_koeficinet = fn_koeficinet * 2
@@ -303,9 +303,9 @@ Partial Public Class CMultiCheckBox
     End Get
     Set(ByVal value As Integer)
       Dim fc_pouzite As String = ""
-      Dim fn_bit As Integer = 1
+      Dim fn_bit As Long = 1
 
-      For fn_i As Integer = 0 To Me.Items.Count - 1
+      For fn_i As Integer = 0 To Math.Min(Me.Items.Count, 31) - 1
         If (value And fn_bit) <> 0 Then
           ' Set bits are written in Items order, so 5 gives "A; C" regardless of which bit the
           ' caller thinks of first.
@@ -565,9 +565,9 @@ Partial Public Class CMultiCheckBox
           Dim fo_item As CKROBComboBoxItem = Nothing
           If mo_itemsHash.TryGetValue(fc_prvek_upp, fo_item) Then
             If Me.mc_values.Length > 0 Then
-              Me.mc_values += mc_oddelovacValues & fo_item.Id.ToString
+              Me.mc_values += mc_oddelovacValues & Convert.ToString(fo_item.Id)
             Else
-              Me.mc_values = fo_item.Id.ToString
+              Me.mc_values = Convert.ToString(fo_item.Id)
             End If
 
             ' A segment is listed in Duplicity when more than one item shares its upper text,

@@ -220,6 +220,8 @@ Public Class DataGridViewSeeker
     End Sub
 
     Private Sub scbFind_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles scbFind.Scroll
+        ' Scroll comes before the bar takes its new value.
+        scbFind.Value = e.NewValue
         OznacVyskyt()
     End Sub
 

@@ -275,6 +275,8 @@ Partial Public Class DatumTextBox
                 ' stays open alongside the form.
                 If ModalniKalendar Then
                     lfrm_frm.ShowDialog(Me.ParentForm)
+                    ' A form shown modally is hidden, not disposed, when it closes.
+                    lfrm_frm.Dispose()
                 Else
                     lfrm_frm.Show()
                 End If

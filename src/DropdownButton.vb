@@ -41,6 +41,9 @@ Public Class DropdownButton
                                      ByVal fc_ItemText As String, _
                                      ByVal fo_ItemValue As Object)
       _Items(fo_Btn).Add(New KeyValuePair(Of String, Object)(fc_ItemText, fo_ItemValue))
+      ' The menu is built again, with the new item, on the next arrow click.
+      If fo_Btn.ContextMenuStrip IsNot Nothing Then fo_Btn.ContextMenuStrip.Dispose()
+      fo_Btn.ContextMenuStrip = Nothing
    End Sub
 
    Public Shared Sub AddDropdownSeparator(ByVal fo_Btn As Button)
@@ -49,6 +52,7 @@ Public Class DropdownButton
 
    Public Shared Sub ClearDropdownItems(ByVal fo_Btn As Button)
       _Items(fo_Btn).Clear()
+      If fo_Btn.ContextMenuStrip IsNot Nothing Then fo_Btn.ContextMenuStrip.Dispose()
       fo_Btn.ContextMenuStrip = Nothing
    End Sub
 
@@ -85,6 +89,8 @@ Public Class DropdownButton
       Dim fo_Btn As Button = sender
       Dim li_Image As Image = My.Resources.Dropdown
       e.Graphics.DrawImage(li_Image, fo_Btn.Width - 2 - (_DropdownWidth + li_Image.Width) \ 2, (fo_Btn.Height - li_Image.Height) \ 2)
+      ' Each read of the resource gives a new bitmap.
+      li_Image.Dispose()
       Dim lo_Brush As Brush = Nothing
       ' One brush is kept per colour and shared by all buttons, so it is not created on every
       ' paint.
@@ -128,8 +134,8 @@ Public Class DropdownButton
                If _Items(fo_Btn).Count = 0 Then
                   _DrpCallback(fo_Btn)(fo_Btn, Nothing, Nothing)
                Else
-                  ' The menu is built once. ClearDropdownItems sets it to Nothing so the next
-                  ' arrow click rebuilds it.
+                  ' The menu is built once. ClearDropdownItems and AddDropdownItem set it to
+                  ' Nothing so the next arrow click rebuilds it.
                   If fo_Btn.ContextMenuStrip Is Nothing Then
                      fo_Btn.ContextMenuStrip = New ContextMenuStrip
                      fo_Btn.ContextMenuStrip.MinimumSize = New Size(fo_Btn.Width, 0)

@@ -106,9 +106,11 @@ Partial Public Class ListViewSeeker
         Dim lc_Find As String = txtFind.Text.ToUpper
 
         ' The box is multiline and accepts Return, so Enter arrives here as a line break in the
-        ' text (vbCrLf, or vbLf under Mono). It is treated as Enter and never used as search text.
+        ' text (vbCrLf, or vbLf under Mono). It is treated as Enter and never used as search text;
+        ' with no row selected Reset keeps the text, so it is cleared here.
         If lc_Find.Contains(vbLf) Then
             Reset()
+            If txtFind.Text.Contains(vbLf) Then txtFind.Text = ""
             RaiseEvent SeekerEntruje()
             Exit Sub
         End If
@@ -185,6 +187,8 @@ Partial Public Class ListViewSeeker
     End Sub
 
     Private Sub scbFind_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles scbFind.Scroll
+        ' Scroll comes before the bar takes its new value.
+        scbFind.Value = e.NewValue
         OznacVyskyt()
     End Sub
 

@@ -144,7 +144,9 @@ Public Class NadrzTextBox
                 ' needle.
                 txtStav.Text = Value.ToString(mc_maska)
             End If
-            PalivomerPaint(pnlPalivomer.CreateGraphics)
+            Using lo_grPanel As Graphics = pnlPalivomer.CreateGraphics
+                PalivomerPaint(lo_grPanel)
+            End Using
             RaiseEvent TextChanged(Me)
         End Set
     End Property
@@ -198,7 +200,9 @@ Public Class NadrzTextBox
                 txtStav.Text = mc_poslStav
             End If
         End If
-        PalivomerPaint(pnlPalivomer.CreateGraphics)
+        Using lo_grPanel As Graphics = pnlPalivomer.CreateGraphics
+            PalivomerPaint(lo_grPanel)
+        End Using
         RaiseEvent TextChanged(Me)
     End Sub
 
@@ -371,13 +375,16 @@ Public Class NadrzTextBox
         'Pokud podklad neexistuje nebo Jeho velikost se MUSÍ ZMĚNIT 
         If mo_palivomerPodklad Is Nothing OrElse mo_palivomerPodklad.Width <> pnlPalivomer.Width OrElse mo_palivomerPodklad.Height <> pnlPalivomer.Height Then
             'Kreslící plátno
+            If mo_palivomerPodklad IsNot Nothing Then mo_palivomerPodklad.Dispose()
             mo_palivomerPodklad = New Bitmap(pnlPalivomer.Width, pnlPalivomer.Height, Imaging.PixelFormat.Format24bppRgb)
         End If
 
         'Namalování podkladu
         Dim lo_gr As Graphics = Graphics.FromImage(mo_palivomerPodklad)
 
-        lo_gr.FillRectangle(New SolidBrush(pnlPalivomer.BackColor), 0, 0, mo_palivomerPodklad.Width, mo_palivomerPodklad.Height)
+        Using lo_brush As New SolidBrush(pnlPalivomer.BackColor)
+            lo_gr.FillRectangle(lo_brush, 0, 0, mo_palivomerPodklad.Width, mo_palivomerPodklad.Height)
+        End Using
 
         Dim lo_velikostPismena As Size = lo_gr.MeasureString("A", lblPodkladPismo.Font).ToSize
         ' Eight equal segments, with one letter width kept free at each side for the end labels.
@@ -395,6 +402,7 @@ Public Class NadrzTextBox
             Dim lo_fo As New Font(Me.lblJednotky.Font(), FontStyle.Italic)
             Dim lo_velikostText As Size = lo_gr.MeasureString(lc_text, lo_fo).ToSize
             lo_gr.DrawString(lc_text, lo_fo, mo_grayBrush, CType(mn_x0 + (mn_x100 - mn_x0 - lo_velikostText.Width) \ 2, Single), CType((mn_y100 - lo_velikostText.Height) \ 2, Single))
+            lo_fo.Dispose()
         Else
             Dim ln_x As Integer
             ln_x = mn_x0
@@ -421,9 +429,12 @@ Public Class NadrzTextBox
                 ln_x = ln_x + ln_aktDelka
             Next
         End If
+        lo_gr.Dispose()
 
         'Vykreslení doopravdického palivomeru
-        PalivomerPaint(pnlPalivomer.CreateGraphics)
+        Using lo_grPanel As Graphics = pnlPalivomer.CreateGraphics
+            PalivomerPaint(lo_grPanel)
+        End Using
     End Sub
 
     ''' <summary>
@@ -433,6 +444,7 @@ Public Class NadrzTextBox
     Private Sub PalivomerPaint(ByVal fo_gr As Graphics)
         If mo_palivomer Is Nothing OrElse mo_palivomer.Width <> pnlPalivomer.Width OrElse mo_palivomer.Height <> pnlPalivomer.Height Then
             'Kreslící plátno
+            If mo_palivomer IsNot Nothing Then mo_palivomer.Dispose()
             mo_palivomer = New Bitmap(pnlPalivomer.Width, pnlPalivomer.Height, Imaging.PixelFormat.Format24bppRgb)
         End If
         Dim lo_gr As Graphics = Graphics.FromImage(mo_palivomer)
@@ -453,6 +465,7 @@ Public Class NadrzTextBox
                 lo_gr.DrawLine(lo_pen, ln_x + 2, mn_y0 + 2, ln_x + 2, mn_y100)
             End If
         End If
+        lo_gr.Dispose()
 
         'Převzeti nakreslené grafiky z pozadí
         fo_gr.DrawImage(mo_palivomer, 0, 0)

@@ -75,6 +75,8 @@ Partial Public Class OnlyItemsTextBox
     Private Sub ShowItems()
         Dim li_LT As Point
         Dim li_RB As Point
+        ' A box not yet placed on a form has no list to show.
+        If Parent Is Nothing Then Exit Sub
         li_LT = Parent.PointToScreen(New Point(Bounds.Left, Bounds.Bottom))
         li_RB = Parent.PointToScreen(New Point(Bounds.Right, Bounds.Bottom))
         ' The list shows at most 5 rows plus 4 pixels; e.g. ItemHeight 13 and 3 items give 43.

@@ -86,8 +86,8 @@ Partial Public Class TELDALINComboBox
   Public Event SelectedIndexListChanged()
 
   ''' <summary>
-  ''' Ids are matched by ToString. Nothing or an unknown Id clears both value and text. Events are
-  ''' raised once at the end.
+  ''' Ids are matched by ToString; an item without an Id matches no value. Nothing or an unknown
+  ''' Id clears both value and text. Events are raised once at the end.
   ''' </summary>
   Public Property Value() As Object
     Get
@@ -97,7 +97,7 @@ Partial Public Class TELDALINComboBox
       Dim ln_index As Integer = -1
       If Value IsNot Nothing Then
         For ln_i As Integer = 0 To mo_items.Count - 1
-          If CType(mo_items(ln_i), CKROBComboBoxItem).Id.ToString = Value.ToString Then
+          If Object.Equals(CType(mo_items(ln_i), CKROBComboBoxItem).Id?.ToString, Value.ToString) Then
             ln_index = ln_i
             Exit For
           End If
@@ -248,8 +248,8 @@ Partial Public Class TELDALINComboBox
 
   Public Sub CopyItems(ByVal fo_combo As TELDALINComboBox)
     For Each lo_item As CKROBComboBoxItem In fo_combo.mo_items
-      ' Copied Ids become strings. An item with Id Nothing makes ToString throw.
-      AddItem(lo_item.Text, lo_item.Id.ToString)
+      ' Copied Ids become strings; an item without an Id stays without one.
+      AddItem(lo_item.Text, lo_item.Id?.ToString)
     Next
   End Sub
 
@@ -266,8 +266,9 @@ Partial Public Class TELDALINComboBox
   Public Function ContainsValue(ByVal fo_id As Object) As Boolean
     ContainsValue = False
     For ln_i As Integer = 0 To mo_items.Count - 1
-      ' Both fo_id and every item Id must not be Nothing, as both are compared by ToString.
-      If CType(mo_items(ln_i), CKROBComboBoxItem).Id.ToString = fo_id.ToString Then
+      ' fo_id must not be Nothing, as both are compared by ToString; an item without an Id
+      ' matches none.
+      If Object.Equals(CType(mo_items(ln_i), CKROBComboBoxItem).Id?.ToString, fo_id.ToString) Then
         ContainsValue = True
         Exit For
       End If
@@ -276,7 +277,7 @@ Partial Public Class TELDALINComboBox
 
   Public Function GetTextForValue(ByVal fo_id As Object) As String
     For ln_i As Integer = 0 To mo_items.Count - 1
-      If CType(mo_items(ln_i), CKROBComboBoxItem).Id.ToString = fo_id.ToString Then
+      If Object.Equals(CType(mo_items(ln_i), CKROBComboBoxItem).Id?.ToString, fo_id.ToString) Then
         Return CType(mo_items(ln_i), CKROBComboBoxItem).Text
       End If
     Next
@@ -497,6 +498,8 @@ Partial Public Class TELDALINComboBox
     ' Leaving rejects prefix-only matches, so with OnlyItems a partial entry is erased.
     JednorazoveNedoplnuj = True
     TELDALINComboBox_TextChanged(Nothing, Nothing)
+    ' An unchanged text returns early in the handler; the flag must not reach the next typing.
+    JednorazoveNedoplnuj = False
     SelectionLength = 0
     SelectionStart = Text.Length
   End Sub

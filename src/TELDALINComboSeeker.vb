@@ -123,9 +123,10 @@ Public Class TELDALINComboSeeker
 
     ''' <summary>
     ''' The range check covers an empty match list. Stepping sets the combo at once, without the
-    ''' delay.
+    ''' delay, and drops a selection still pending from typing.
     ''' </summary>
     Private Sub OznacVyskyt()
+        mo_selectItem = Nothing
         If scbFind.Value >= 0 And scbFind.Value < mo_items.Count Then
             lblPos.Text = " " & (scbFind.Value + 1).ToString & Lang.Text(619, ". z ") & mo_items.Count.ToString
             mo_combo.Value = mo_items.Item(scbFind.Value).Id
@@ -133,6 +134,8 @@ Public Class TELDALINComboSeeker
     End Sub
 
     Private Sub scbFind_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles scbFind.Scroll
+        ' Scroll comes before the bar takes its new value.
+        scbFind.Value = e.NewValue
         OznacVyskyt()
     End Sub
 

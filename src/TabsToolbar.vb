@@ -50,6 +50,7 @@ Inherits System.Windows.Forms.UserControl
         Dim lo_size1 As System.Drawing.SizeF = lo_graph.MeasureString(fc_name, mo_fontNormal)
         Dim lo_size2 As System.Drawing.SizeF = lo_graph.MeasureString(fc_name, mo_fontSelected)
 
+        lo_graph.Dispose()
         ln_textWidth = System.Math.Max(Convert.ToInt32(lo_size1.Width), Convert.ToInt32(lo_size2.Width))
         ' Text height only ever grows. Removing a tab does not lower it.
         mn_textHeight = System.Math.Max(mn_textHeight, System.Math.Max(Convert.ToInt32(lo_size1.Height), Convert.ToInt32(lo_size2.Height)))
@@ -289,11 +290,13 @@ Inherits System.Windows.Forms.UserControl
     #End Region
 
     Private Sub Repaint()
-        ' The bitmap is rebuilt only when the control size changes. A zero width or height makes
-        ' the Bitmap constructor throw.
+        ' The bitmap is rebuilt only when the control size changes. A zero width or height would
+        ' make the Bitmap constructor throw, and there is nothing to draw.
+        If Width = 0 OrElse Height = 0 Then Exit Sub
         Dim lb_init As Boolean = mo_bitmap Is Nothing OrElse _
             mo_bitmap.Width <> Width OrElse mo_bitmap.Height <> Height
         If lb_init Then
+            If mo_bitmap IsNot Nothing Then mo_bitmap.Dispose()
             mo_bitmap = New System.Drawing.Bitmap(Width, Height, Imaging.PixelFormat.Format24bppRgb)
         End If
 
@@ -370,6 +373,7 @@ Inherits System.Windows.Forms.UserControl
                 ln_startPos + mn_leftBorder + mn_imageWidth + mn_textSpace, ln_textTop)
         End If
 
+        lo_graphics.Dispose()
         'vykresleni se suplovalo z formu
         Dim lo_graph As System.Drawing.Graphics = Me.CreateGraphics()
         ' Also draws straight to the screen, so changes show without waiting for a Paint message.

@@ -112,8 +112,9 @@ Public Class TreeViewEx
             While lo_uzelkyNaFronte.Count > 0
                 Dim lo_uzel As TreeNode = lo_uzelkyNaFronte.Dequeue
 
-                'nastav stav
-                If value(lo_uzel) Then
+                'nastav stav; a node added since saving keeps its own
+                If Not value.ContainsKey(lo_uzel) Then
+                ElseIf value(lo_uzel) Then
                     lo_uzel.Expand()
                 Else
                     lo_uzel.Collapse()

@@ -111,7 +111,8 @@ Public Class TreeViewSeeker
 
     Private Sub OznacVyskyt()
         ' Value is 0-based and is shown 1-based, so Value 2 reads as position 3. With no matches,
-        ' nothing runs.
+        ' nothing runs. A selection still pending from typing is dropped.
+        mo_selectNode = Nothing
         If (scbFind.Value >= 0) And (scbFind.Value < mo_nodes.Count) Then
             lblPos.Text = " " & (scbFind.Value + 1).ToString() & Lang.Text(619, ". z ") & mo_nodes.Count.ToString() ' ". z "
             mo_tree.SelectedNode = CType(mo_nodes(scbFind.Value), TreeNode)
@@ -119,6 +120,8 @@ Public Class TreeViewSeeker
     End Sub
 
     Private Sub scbFind_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles scbFind.Scroll
+        ' Scroll comes before the bar takes its new value.
+        scbFind.Value = e.NewValue
         OznacVyskyt()
     End Sub
 

@@ -91,7 +91,8 @@ Friend Class frmCisloComboBox
                     Me.Displej.Cislo = 0
                     Me.Displej.Operace = 0
                 Case 109
-                    Me.Displej.ZmenZnamenko()
+                    ' The key counts only where the sign button does, for fields that allow negatives.
+                    If Me.cmdTlacitko10.Enabled Then Me.Displej.ZmenZnamenko()
                 Case 43
                     Me.Displej.Operace = 1
                     Me.ProvedOperaci()

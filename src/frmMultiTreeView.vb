@@ -67,7 +67,9 @@ Public Class frmMultiTreeView
         MaxWidthOfNodes(trvTree.Nodes, ln_max)
         ' Adds room for the vertical scroll bar and a margin of 20 pixels at 96 DPI, e.g. 30 at
         ' 144 DPI.
-        Return ln_max + SystemInformation.VerticalScrollBarWidth + CInt(20.0 * Me.CreateGraphics.DpiX / 96.0)
+        Using lo_graphics As Graphics = Me.CreateGraphics
+            Return ln_max + SystemInformation.VerticalScrollBarWidth + CInt(20.0 * lo_graphics.DpiX / 96.0)
+        End Using
     End Function
     '-------------------------------------------------------------
     Private Sub MaxWidthOfNodes(ByVal fo_nodes As TreeNodeCollection, ByRef fn_max As Integer)
@@ -89,8 +91,10 @@ Public Class frmMultiTreeView
         ' measuring.
         trvTree.TopNode = trvTree.Nodes(0)
 
-        Return BottomOfNode(trvTree.Nodes(trvTree.Nodes.Count - 1)) + SystemInformation.ToolWindowCaptionHeight _
-                 + CInt(20.0 * Me.CreateGraphics.DpiX / 96.0)
+        Using lo_graphics As Graphics = Me.CreateGraphics
+            Return BottomOfNode(trvTree.Nodes(trvTree.Nodes.Count - 1)) + SystemInformation.ToolWindowCaptionHeight _
+                     + CInt(20.0 * lo_graphics.DpiX / 96.0)
+        End Using
     End Function
     '-------------------------------------------------------------
     Private Function BottomOfNode(ByVal fo_node As TreeNode) As Integer
@@ -199,7 +203,7 @@ Public Class frmMultiTreeView
                      , ByRef fc_text As String, ByRef fc_values As String)
         ' Depth-first, parent before children. Text is joined with Oddelovac and a space, values
         ' with OddelovacValues alone; with "," and ";", nodes A (Tag 1) and B (Tag 2) give "A, B"
-        ' and "1;2". Every checked node needs a Tag.
+        ' and "1;2". A checked node without a Tag, such as a grouping node, adds text only.
         For Each lo_node As TreeNode In fo_nodes
             If lo_node.Checked Then
                 If fc_text.Length = 0 Then
@@ -207,7 +211,7 @@ Public Class frmMultiTreeView
                 Else
                     fc_text &= ParentControl.Oddelovac & " " & lo_node.Text
                 End If
-                If lo_node IsNot Nothing Then
+                If lo_node.Tag IsNot Nothing Then
                     If fc_values.Length = 0 Then
                         fc_values = lo_node.Tag.ToString
                     Else

@@ -69,13 +69,20 @@ Public Class CMultiCheckBoxTests
                 Dim kraj As TreeNode = TreeViewEx.PridejNode(vyber.Tree, Nothing, "Kraj", 10)
                 TreeViewEx.PridejNode(vyber.Tree, kraj, "Benešov", 11)
                 TreeViewEx.PridejNode(vyber.Tree, kraj, "Kladno", 12)
+                ' A grouping node and a typed item have no Id.
+                vyber.Tree.Nodes.Add("Ostatní")
+                vyber.AddItem("Kladno", 12)
+                vyber.AddItem("Jinde")
+                vyber.Text = "Kladno; Jinde"
+                Assert.Equal("12,", vyber.Values)
                 Zavolej(vyber, "imgCalc_MouseUp", Nothing, Mys(1, 1))
                 Dim stromy As Form = OtevrenyFormular("frmMultiTreeView")
                 Dim strom As TreeView = Clen(stromy, "trvTree")
                 strom.Nodes(0).Nodes(0).Checked = True
                 strom.Nodes(0).Nodes(1).Checked = True
+                strom.Nodes(1).Checked = True
                 Zavolej(stromy, "tmrAfterCheck_Tick", Nothing, EventArgs.Empty)
-                Assert.Equal("Benešov; Kladno", vyber.Text)
+                Assert.Equal("Benešov; Kladno; Ostatní", vyber.Text)
                 Assert.Equal("11,12", vyber.Values)
                 stromy.Close()
                 ' Reopened, the checks come back from Values.
@@ -139,6 +146,8 @@ Public Class TreeViewExTests
                 Assert.True(stav(kraj))
                 Assert.False(stav(okres))
                 strom.ExpandAll()
+                ' A node added since saving keeps its own state.
+                TreeViewEx.PridejNode(strom, kraj, "Okres 2", 5)
                 TreeViewEx.StavRozbaleni(strom) = stav
                 Assert.True(kraj.IsExpanded)
                 Assert.False(okres.IsExpanded)

@@ -6,7 +6,8 @@ Public Class CisloTextBoxTests
     End Sub
 
     ''' <summary>After the sign change a digit was added towards zero (5, ±, 3 gave -47), and
-    ''' backspace floored a negative number (-1.25 gave -1.3).</summary>
+    ''' backspace floored a negative number (-1.25 gave -1.3). A set 2.5 counted its point as no
+    ''' decimal, so a further digit 5 gave 3.</summary>
     <Fact>
     Public Sub J7_CalculatorKeysWriteCisloFloat()
         NaVlakne(
@@ -15,6 +16,7 @@ Public Class CisloTextBoxTests
                 Dim form As Form = Formular(cislo)
                 Zavolej(cislo, "imgCalc_MouseUp", cislo, Mys(1, 1))
                 Dim kalkulacka As Form = OtevrenyFormular("frmCisloComboBox")
+                Dim displej As Object = Clen(kalkulacka, "Displej")
                 Stiskni(kalkulacka, "5m3")
                 Assert.Equal(-53.0, cislo.CisloFloat)
                 Stiskni(kalkulacka, "c1m.25")
@@ -24,6 +26,9 @@ Public Class CisloTextBoxTests
                 Stiskni(kalkulacka, "e12+3*2=")
                 Assert.Equal(18.0, cislo.CisloFloat)
                 Assert.Null(OtevrenyFormular("frmCisloComboBox"))
+                Zavolej(displej, "set_Cislo", 2.5)
+                Zavolej(displej, "PridejCifru", 5.0)
+                Assert.Equal(2.55, CDbl(Clen(displej, "Cislo")), 10)
                 form.Close()
             End Sub)
     End Sub

@@ -26,6 +26,12 @@ Public Class DropdownButtonTests
                 tlacitko.ContextMenuStrip.Items(1).PerformClick()
                 Assert.Equal(2, vybrano)
                 tlacitko.ContextMenuStrip.Close()
+                ' An item added later shows the next time the menu opens.
+                DropdownButton.AddDropdownItem(tlacitko, "Jako CSV", 3)
+                Zavolej(GetType(DropdownButton), "_MouseDownHandler", tlacitko, Mys(90, 10))
+                tlacitko.PerformClick()
+                Assert.Equal(3, tlacitko.ContextMenuStrip.Items.Count)
+                tlacitko.ContextMenuStrip.Close()
                 form.Close()
             End Sub)
     End Sub

@@ -42,7 +42,7 @@ Public Class ItemsTextBoxTests
     Public Sub J20_AcceptsOnlyTextOfAnItem()
         NaVlakne(
             Sub()
-                Dim jenObce As New OnlyItemsTextBox With {.Width = 200}
+                Dim jenObce As New OnlyItemsTextBox With {.Width = 200, .Text = "x"}
                 Dim form As Form = Formular(jenObce)
                 jenObce.LoadItems(Obce(), "Nazev")
                 jenObce.AddItem("Kolín")
@@ -158,6 +158,8 @@ Public Class OtherControlTests
                 Assert.Equal(2, CType(Clen(zalozky, "mo_names"), List(Of String)).Count)
                 zalozky.SelectedIndex = 0
                 Assert.Equal(2, vybrano)
+                ' A strip squeezed to nothing, as in a minimized form, draws nothing.
+                zalozky.Width = 0
                 form.Close()
             End Sub)
     End Sub

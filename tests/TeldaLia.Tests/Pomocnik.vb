@@ -8,6 +8,8 @@ Module Pomocnik
     Private Const Vse As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
     Private ReadOnly Fronta As New Concurrent.BlockingCollection(Of Action)
     Private ReadOnly Vlakno As Threading.Thread = SpustVlakno()
+    ''' <summary>An exception thrown inside a window procedure, which Windows Forms only reports.</summary>
+    Private ChybaOkna As Exception
 
     Private Function SpustVlakno() As Threading.Thread
         Dim vlakno As New Threading.Thread(Sub()
@@ -16,6 +18,7 @@ Module Pomocnik
                                                Next
                                            End Sub) With {.IsBackground = True}
         vlakno.SetApartmentState(Threading.ApartmentState.STA)
+        AddHandler Application.ThreadException, Sub(s, e) ChybaOkna = e.Exception
         vlakno.Start()
         Return vlakno
     End Function
@@ -28,7 +31,9 @@ Module Pomocnik
         Using hotovo As New Threading.ManualResetEventSlim
             Fronta.Add(Sub()
                            Try
+                               ChybaOkna = Nothing
                                test()
+                               If ChybaOkna IsNot Nothing Then Throw New Exception("Chyba v okně", ChybaOkna)
                                ' Graphics the controls leave undisposed are finalized here, while no
                                ' control draws: Mono's finalizer otherwise deadlocks with drawing.
                                GC.Collect()

@@ -78,6 +78,10 @@ Public Class SeekerTests
                 Assert.True(pohled.Items(1).Selected)
                 hledani.txtFind.Text = "qq"
                 Assert.Contains("nenalezeno", CType(Clen(hledani, "lblPos"), Label).Text)
+                ' Enter with no item selected still empties the box, so the next key searches again.
+                pohled.SelectedItems.Clear()
+                hledani.txtFind.Text = "qq" & vbLf
+                Assert.Equal("", hledani.txtFind.Text)
                 form.Close()
             End Sub)
     End Sub

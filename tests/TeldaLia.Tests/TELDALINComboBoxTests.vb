@@ -37,14 +37,16 @@ Public Class TELDALINComboBoxTests
                 Assert.Equal("Praha", combo.Text)
                 Assert.Equal(1, combo.Value)
                 Assert.True(zmen >= 4)
-                ' A copy takes the items with their Ids as text.
+                ' A copy takes the items with their Ids as text; an item without an Id matches no value.
+                combo.AddItem("Jinde")
                 Dim kopie As New TELDALINComboBox
                 form.Controls.Add(kopie)
                 kopie.CopyItems(combo)
                 kopie.AddItem("Ostrava", 4)
                 kopie.Value = 3
                 Assert.Equal("Pardubice", kopie.Text)
-                Assert.Equal(4, kopie.CountItems())
+                Assert.Equal(5, kopie.CountItems())
+                Assert.False(kopie.ContainsValue(""))
                 form.Close()
             End Sub)
     End Sub
@@ -63,11 +65,16 @@ Public Class TELDALINComboBoxTests
                 combo.SelectedText = "x"
                 Assert.Equal("Brno", combo.Text)
                 Assert.Equal(2, combo.Value)
-                ' Leaving with a prefix that only starts an item erases it.
+                ' Leaving with a completed prefix keeps the item.
                 combo.Text = ""
                 combo.SelectedText = "P"
                 Zavolej(combo, "TELDALINComboBox_Leave", combo, EventArgs.Empty)
                 Assert.Equal("Praha", combo.Text)
+                ' Leaving an empty box leaves completion on for the next typing.
+                combo.Value = Nothing
+                Zavolej(combo, "TELDALINComboBox_Leave", combo, EventArgs.Empty)
+                combo.SelectedText = "B"
+                Assert.Equal("Brno", combo.Text)
                 form.Close()
             End Sub)
     End Sub
@@ -88,6 +95,13 @@ Public Class TELDALINComboBoxTests
                 Zavolej(hledani, "txtFind_KeyDown", hledani.txtFind, New KeyEventArgs(Keys.Down))
                 Assert.Equal(2, combo.Value)
                 Assert.Equal("Brno", combo.Text)
+                ' A step taken before the typing delay ends is not undone by it.
+                hledani.txtFind.Text = "A"
+                Zavolej(hledani, "txtFind_KeyDown", hledani.txtFind, New KeyEventArgs(Keys.Down))
+                For i As Integer = 1 To 5
+                    Zavolej(hledani, "tmrSelect_Tick", Nothing, EventArgs.Empty)
+                Next
+                Assert.Equal(3, combo.Value)
                 hledani.txtFind.Text = "xyz"
                 Assert.Contains("nenalezeno", CType(Clen(hledani, "lblPos"), Label).Text)
                 form.Close()
