@@ -284,8 +284,7 @@ Partial Public Class CMultiCheckBox
   Public Property BitsValue() As Integer
     Get
       ' Bit i stands for Items(i), matched by trimmed upper text. An Integer has room for at most
-      ' 31 item bits, so later items have none. With items A, B, C, the text "C; A" gives 1 Or 4
-      ' = 5.
+      ' 31 item bits, so later items get none. With items A, B, C, the text "C; A" gives 1 Or 4 = 5.
       Dim fh_pouzite As Dictionary(Of String, Object) = Me.UsedItems(True)
 
       Dim fn_vysledek As Integer = 0
