@@ -469,8 +469,6 @@ Public Class NadrzTextBox
 
         'Převzeti nakreslené grafiky z pozadí
         fo_gr.DrawImage(mo_palivomer, 0, 0)
-        ' Under Mono a Graphics from CreateGraphics shows nothing until it is flushed.
-        fo_gr.Flush()
     End Sub
 
     ''' <summary>
