@@ -344,35 +344,35 @@ Partial Public Class CMultiCheckBox
 #End Region
 
 #Region "imgCheck"
-  Private Sub imgCalc_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles imgCheck.Paint
+  Private Sub imgCheck_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles imgCheck.Paint
     ' The image index is the base (0 for the checklist, 4 for the tree) plus the state (0 ready, 1
     ' down, 2 up, 3 disabled), which follows the key order in imlCheck. The 16-pixel image is
     ' centred: a Height of 20 gives y = 2.
     imlCheck.Draw(e.Graphics, 2, (Me.Height - 16) \ 2, mn_BaseImageIndex + mn_CheckImageIndex)
   End Sub
 
-  Private Sub imgCalc_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imgCheck.MouseEnter
+  Private Sub imgCheck_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imgCheck.MouseEnter
     If Me.Enabled Then
       mn_CheckImageIndex = 2
       imgCheck.Refresh()
     End If
   End Sub
 
-  Private Sub imgCalc_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imgCheck.MouseLeave
+  Private Sub imgCheck_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imgCheck.MouseLeave
     If Me.Enabled Then
       mn_CheckImageIndex = 0
       imgCheck.Refresh()
     End If
   End Sub
 
-  Private Sub imgCalc_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles imgCheck.MouseDown
+  Private Sub imgCheck_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles imgCheck.MouseDown
     If Me.Enabled Then
       mn_CheckImageIndex = 1
       imgCheck.Refresh()
     End If
   End Sub
 
-  Private Sub imgCalc_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles imgCheck.MouseUp
+  Private Sub imgCheck_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles imgCheck.MouseUp
     If Me.Enabled Then
       If ml_treeViewMode Then
         If Not mo_frmTree Is Nothing AndAlso mo_frmTree.ZavrenoTS > Date.Now.AddMilliseconds(-200) Then Return

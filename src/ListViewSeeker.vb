@@ -192,11 +192,11 @@ Partial Public Class ListViewSeeker
         OznacVyskyt()
     End Sub
 
-    Private Sub DataGridViewSeeker_ForeColorChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ForeColorChanged
+    Private Sub ListViewSeeker_ForeColorChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ForeColorChanged
         lblPos.ForeColor = Me.ForeColor
     End Sub
 
-    Private Sub DataGridViewSeeker_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus
+    Private Sub ListViewSeeker_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus
         txtFind.Select()
     End Sub
 

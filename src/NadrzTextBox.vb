@@ -210,7 +210,7 @@ Public Class NadrzTextBox
         SelectAll()
     End Sub
 
-    Private Sub CisloTextBox_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter
+    Private Sub NadrzTextBox_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter
         If txtStav.Enabled And Me.ActiveControl IsNot txtStav Then txtStav.Select()
     End Sub
 

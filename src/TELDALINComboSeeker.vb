@@ -139,11 +139,11 @@ Public Class TELDALINComboSeeker
         OznacVyskyt()
     End Sub
 
-    Private Sub TreeViewSeeker_ForeColorChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ForeColorChanged
+    Private Sub TELDALINComboSeeker_ForeColorChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ForeColorChanged
         lblPos.ForeColor = Me.ForeColor
     End Sub
 
-    Private Sub TreeViewSeeker_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.GotFocus
+    Private Sub TELDALINComboSeeker_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.GotFocus
         txtFind.Select()
     End Sub
 

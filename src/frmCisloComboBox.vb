@@ -30,7 +30,7 @@ Friend Class frmCisloComboBox
         Me.Displej.Operace = 5
     End Sub
 
-    Private Sub cmdTlacitko_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdTlacitko19.MouseDown, cmdTlacitko18.MouseDown, cmdTlacitko17.MouseDown, cmdTlacitko16.MouseDown, cmdTlacitko15.MouseDown, cmdTlacitko14.MouseDown, cmdTlacitko13.MouseDown, cmdTlacitko12.MouseDown, cmdTlacitko11.MouseDown, cmdTlacitko10.MouseDown, cmdTlacitko9.MouseDown, cmdTlacitko8.MouseDown, cmdTlacitko7.MouseDown, cmdTlacitko6.MouseDown, cmdTlacitko5.MouseDown, cmdTlacitko4.MouseDown, cmdTlacitko3.MouseDown, cmdTlacitko2.MouseDown, cmdTlacitko1.MouseDown, cmdTlacitko0.MouseDown
+    Private Sub cmdTlacitko_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdTlacitko19.MouseDown, cmdTlacitko18.MouseDown, cmdTlacitko17.MouseDown, cmdTlacitko16.MouseDown, cmdTlacitko15.MouseDown, cmdTlacitko14.MouseDown, cmdTlacitko13.MouseDown, cmdTlacitko12.MouseDown, cmdTlacitko11.MouseDown, cmdTlacitko10.MouseDown, cmdTlacitko9.MouseDown, cmdTlacitko8.MouseDown, cmdTlacitko7.MouseDown, cmdTlacitko6.MouseDown, cmdTlacitko5.MouseDown, cmdTlacitko4.MouseDown, cmdTlacitko3.MouseDown, cmdTlacitko2.MouseDown, cmdTlacitko1.MouseDown, cmdTlacitko0.MouseDown
         Me.Tlacitko(Val(eventSender.Tag))
     End Sub
 

@@ -107,7 +107,7 @@ Public Class frmMultiTreeView
         Return BottomOfNode(fo_node.Nodes(fo_node.Nodes.Count - 1))
     End Function
     '-------------------------------------------------------------
-    Private Sub frmMultiCheckBox_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
+    Private Sub frmMultiTreeView_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
         Me.Close()
         ZavrenoTS = DateTime.Now
     End Sub

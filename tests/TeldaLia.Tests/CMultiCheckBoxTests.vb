@@ -46,7 +46,7 @@ Public Class CMultiCheckBoxTests
                 Dim vyber As CMultiCheckBox = Barvy()
                 Dim form As Form = Formular(vyber)
                 vyber.Text = "zelená"
-                Zavolej(vyber, "imgCalc_MouseUp", Nothing, Mys(1, 1))
+                Zavolej(vyber, "imgCheck_MouseUp", Nothing, Mys(1, 1))
                 Dim seznam As Form = OtevrenyFormular("frmMultiCheckBox")
                 Dim zaskrtnuti As CheckedListBox = Clen(seznam, "lstCheck")
                 Assert.True(zaskrtnuti.GetItemChecked(1))
@@ -75,7 +75,7 @@ Public Class CMultiCheckBoxTests
                 vyber.AddItem("Jinde")
                 vyber.Text = "Kladno; Jinde"
                 Assert.Equal("12,", vyber.Values)
-                Zavolej(vyber, "imgCalc_MouseUp", Nothing, Mys(1, 1))
+                Zavolej(vyber, "imgCheck_MouseUp", Nothing, Mys(1, 1))
                 Dim stromy As Form = OtevrenyFormular("frmMultiTreeView")
                 Dim strom As TreeView = Clen(stromy, "trvTree")
                 strom.Nodes(0).Nodes(0).Checked = True
@@ -86,7 +86,7 @@ Public Class CMultiCheckBoxTests
                 Assert.Equal("11,12", vyber.Values)
                 stromy.Close()
                 ' Reopened, the checks come back from Values.
-                Zavolej(vyber, "imgCalc_MouseUp", Nothing, Mys(1, 1))
+                Zavolej(vyber, "imgCheck_MouseUp", Nothing, Mys(1, 1))
                 stromy = OtevrenyFormular("frmMultiTreeView")
                 strom = Clen(stromy, "trvTree")
                 Assert.True(strom.Nodes(0).Nodes(1).Checked)
@@ -99,7 +99,7 @@ Public Class CMultiCheckBoxTests
                 jeden.SetTreeViewMode(False, True)
                 kraj = TreeViewEx.PridejNode(jeden.Tree, Nothing, "Kraj", 10)
                 TreeViewEx.PridejNode(jeden.Tree, kraj, "Benešov", 11)
-                Zavolej(jeden, "imgCalc_MouseUp", Nothing, Mys(1, 1))
+                Zavolej(jeden, "imgCheck_MouseUp", Nothing, Mys(1, 1))
                 stromy = OtevrenyFormular("frmMultiTreeView")
                 strom = Clen(stromy, "trvTree")
                 Dim misto As Rectangle = strom.Nodes(0).Bounds
