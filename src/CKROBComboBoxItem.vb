@@ -17,6 +17,6 @@ Public Class CKROBComboBoxItem
         UpperText = Text.ToUpper()
     End Sub
     Public Overrides Function ToString() As String
-        Return (Text)
+        Return Text
     End Function
 End Class

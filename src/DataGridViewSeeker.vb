@@ -123,7 +123,7 @@ Public Class DataGridViewSeeker
         Dim fi_Row As Integer
         Dim fc_K As String
         '
-        ' Ošetøení v pøípadì multiline :
+        ' Ošetření v případě multiline :
         If fc_Text.Contains(vbLf) Then
             ' AcceptsReturn makes Enter insert a line break (vbCrLf, or vbLf under Mono), which
             ' confirms the search: Reset clears the text, re-running this handler with empty text,
@@ -142,7 +142,7 @@ Public Class DataGridViewSeeker
             mo_Nalezeno.Clear()
             '
             If Not Grid Is Nothing AndAlso fc_Text <> "" Then
-                ' Naprní øetìzec mo_Nalezeno pøislušnými výskyty :
+                ' Naplní řetězec mo_Nalezeno příslušnými výskyty :
                 For fi_Row = 0 To Grid.Rows.Count - 1
                     ' Every row must be bound to a DataRowView, and GridColumn1 must name a column
                     ' of its table; keys are grid row indexes, so matches stay in grid order.

@@ -192,7 +192,7 @@ Public Class DropdownButton
       Dim fo_Item As ToolStripMenuItem = sender
       Dim lo_UserVar As Object() = CType(fo_Item.Tag, Object())
       Dim fo_Btn As Button = lo_UserVar(0)
-      Dim fo_ItemCont As KeyValuePair(Of String, Object) = lo_UserVar((1))
+      Dim fo_ItemCont As KeyValuePair(Of String, Object) = lo_UserVar(1)
       _DrpCallback(fo_Btn)(fo_Btn, fo_ItemCont.Key, fo_ItemCont.Value)
    End Sub
 

@@ -216,11 +216,11 @@ Partial Public Class TELDALINComboBox
         End If
         If fo_ColText.GetType Is GetType(Integer) Then
           lo_item.Text = lo_rw.Item(Convert.ToInt32(fo_ColText)).ToString
-          ' Items and mo_items stay parallel by index. The " " must equal Neviditelny.
-          MyBase.Items.Add(" " & lo_rw.Item(Convert.ToInt32(fo_ColText)).ToString)
+          ' Items and mo_items stay parallel by index.
+          MyBase.Items.Add(Neviditelny & lo_rw.Item(Convert.ToInt32(fo_ColText)).ToString)
         Else
           lo_item.Text = lo_rw.Item(CType(fo_ColText, String)).ToString
-          MyBase.Items.Add(" " & lo_rw.Item(CType(fo_ColText, String)).ToString)
+          MyBase.Items.Add(Neviditelny & lo_rw.Item(CType(fo_ColText, String)).ToString)
         End If
         lo_item.UpperText = lo_item.Text.ToUpper
         mo_items.Add(lo_item)
@@ -238,7 +238,7 @@ Partial Public Class TELDALINComboBox
   End Sub
 
   Public Sub AddItem(ByVal fc_text As String, Optional ByVal fo_id As Object = Nothing)
-    Me.Items.Add(" " & fc_text)
+    Me.Items.Add(Neviditelny & fc_text)
     Dim lo_item As New CKROBComboBoxItem
     lo_item.Id = fo_id
     lo_item.Text = fc_text

@@ -26,8 +26,8 @@ Friend Class frmCisloComboBox
         Me.cmdTlacitko10.Enabled = Me.ParentControl.ZapCisla
 
         Me.Displej.Cislo = Me.ParentControl.CisloFloat
-        ' Starting at 5 makes the first digit replace the field's value rather than extend it.
-        Me.Displej.Operace = 5
+        ' Starting at coRovnaSe makes the first digit replace the field's value rather than extend it.
+        Me.Displej.Operace = CCisloOperace.coRovnaSe
     End Sub
 
     Private Sub cmdTlacitko_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdTlacitko19.MouseDown, cmdTlacitko18.MouseDown, cmdTlacitko17.MouseDown, cmdTlacitko16.MouseDown, cmdTlacitko15.MouseDown, cmdTlacitko14.MouseDown, cmdTlacitko13.MouseDown, cmdTlacitko12.MouseDown, cmdTlacitko11.MouseDown, cmdTlacitko10.MouseDown, cmdTlacitko9.MouseDown, cmdTlacitko8.MouseDown, cmdTlacitko7.MouseDown, cmdTlacitko6.MouseDown, cmdTlacitko5.MouseDown, cmdTlacitko4.MouseDown, cmdTlacitko3.MouseDown, cmdTlacitko2.MouseDown, cmdTlacitko1.MouseDown, cmdTlacitko0.MouseDown
@@ -69,10 +69,10 @@ Friend Class frmCisloComboBox
     Private Sub Tlacitko(ByRef fc_kod As Integer)
         Dim lo_temp As CCisloOperace
 
-        ' Operace 0 means a number is being typed. Any other value means an operator was just
+        ' Operace coNic means a number is being typed. Any other value means an operator was just
         ' chosen, so a further operator only replaces it, and backspace, separator and sign are
         ' ignored.
-        If Me.Displej.Operace = 0 Then
+        If Me.Displej.Operace = CCisloOperace.coNic Then
             Select Case fc_kod
                 Case 8
                     Me.Displej.OdeberCifru()
@@ -84,29 +84,29 @@ Friend Class frmCisloComboBox
                 Case 99
                     'Vymaže číslo
                     Me.Displej.Cislo = 0
-                    Me.Displej.Operace = 0
+                    Me.Displej.Operace = CCisloOperace.coNic
                     Me.VyprazdniZasobnik()
                 Case 101
                     'Vymaže číslo
                     Me.Displej.Cislo = 0
-                    Me.Displej.Operace = 0
+                    Me.Displej.Operace = CCisloOperace.coNic
                 Case 109
                     ' The key counts only where the sign button does, for fields that allow negatives.
                     If Me.cmdTlacitko10.Enabled Then Me.Displej.ZmenZnamenko()
                 Case 43
-                    Me.Displej.Operace = 1
+                    Me.Displej.Operace = CCisloOperace.coPlus
                     Me.ProvedOperaci()
                 Case 45
-                    Me.Displej.Operace = 2
+                    Me.Displej.Operace = CCisloOperace.coMinus
                     Me.ProvedOperaci()
                 Case 42
-                    Me.Displej.Operace = 3
+                    Me.Displej.Operace = CCisloOperace.coKrat
                     Me.ProvedOperaci()
                 Case 47
-                    Me.Displej.Operace = 4
+                    Me.Displej.Operace = CCisloOperace.coDeleno
                     Me.ProvedOperaci()
                 Case 61
-                    Me.Displej.Operace = 5
+                    Me.Displej.Operace = CCisloOperace.coRovnaSe
                     Me.ProvedOperaci()
                     Me.DialogResult = Windows.Forms.DialogResult.OK
                     Me.Close()
@@ -116,7 +116,7 @@ Friend Class frmCisloComboBox
             Select Case fc_kod
                 Case 48 To 57
                     'Pokud nebyla diskutovana zadna operace v zasobniku, je zadavano souhrnne cislo
-                    If Not Me.Displej.Operace = 5 Then
+                    If Not Me.Displej.Operace = CCisloOperace.coRovnaSe Then
                         lo_temp = New CCisloOperace
                         lo_temp.Cislo = Me.Displej.Cislo
                         lo_temp.Operace = Me.Displej.Operace
@@ -124,25 +124,25 @@ Friend Class frmCisloComboBox
                         Me.Zasobnik.Add(lo_temp)
                     End If
                     Me.Displej.Cislo = 0
-                    Me.Displej.Operace = 0
+                    Me.Displej.Operace = CCisloOperace.coNic
                     Me.Displej.PridejCifru(fc_kod - 48)
                 Case 99
                     Me.Displej.Cislo = 0
-                    Me.Displej.Operace = 0
+                    Me.Displej.Operace = CCisloOperace.coNic
                     Me.VyprazdniZasobnik()
                 Case 101
                     Me.Displej.Cislo = 0
-                    Me.Displej.Operace = 0
+                    Me.Displej.Operace = CCisloOperace.coNic
                 Case 43
-                    Me.Displej.Operace = 1
+                    Me.Displej.Operace = CCisloOperace.coPlus
                 Case 45
-                    Me.Displej.Operace = 2
+                    Me.Displej.Operace = CCisloOperace.coMinus
                 Case 42
-                    Me.Displej.Operace = 3
+                    Me.Displej.Operace = CCisloOperace.coKrat
                 Case 47
-                    Me.Displej.Operace = 4
+                    Me.Displej.Operace = CCisloOperace.coDeleno
                 Case 61
-                    Me.Displej.Operace = 5
+                    Me.Displej.Operace = CCisloOperace.coRovnaSe
                     Me.ProvedOperaci()
                     Me.DialogResult = Windows.Forms.DialogResult.OK
                     Me.Close()
@@ -150,7 +150,7 @@ Friend Class frmCisloComboBox
         End If
 
         ' Backspace applies only while a nonzero number is being typed.
-        Me.cmdTlacitko19.Enabled = (Me.Displej.Operace = 0 And Not Me.Displej.Cislo = 0)
+        Me.cmdTlacitko19.Enabled = (Me.Displej.Operace = CCisloOperace.coNic And Not Me.Displej.Cislo = 0)
 
         ' The field is written after every key, so closing by cancel or deactivation leaves the
         ' last shown value in it.
@@ -167,13 +167,13 @@ Friend Class frmCisloComboBox
             lo_temp = Me.Zasobnik(Me.Zasobnik.Count)
             If Me.Displej.Priorita <= lo_temp.Priorita Then
                 Select Case lo_temp.Operace
-                    Case 1
+                    Case CCisloOperace.coPlus
                         Me.Displej.Cislo = lo_temp.Cislo + Me.Displej.Cislo
-                    Case 2
+                    Case CCisloOperace.coMinus
                         Me.Displej.Cislo = lo_temp.Cislo - Me.Displej.Cislo
-                    Case 3
+                    Case CCisloOperace.coKrat
                         Me.Displej.Cislo = lo_temp.Cislo * Me.Displej.Cislo
-                    Case 4
+                    Case CCisloOperace.coDeleno
                         Me.Displej.Cislo = lo_temp.Cislo / Me.Displej.Cislo
                 End Select
                 Me.Zasobnik.Remove(Me.Zasobnik.Count)
