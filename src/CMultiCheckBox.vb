@@ -176,17 +176,17 @@ Partial Public Class CMultiCheckBox
         Dim fc_hodnota2 As String = fc_hodnota1.Trim
 
         ' Pokud hodnota existuje v hash tabulce, vratim jeji Id, jinak vracim puvodni text
-        Dim fc_tmp As String = fc_hodnota2.ToUpper
+        Dim fc_hodnotaUpper As String = fc_hodnota2.ToUpper
 
         ' Only the first occurrence of each upper text counts. Known items give their Id and
         ' unknown ones give the trimmed text, joined by mc_oddelovacValues. With Apple as Id 7,
         ' "Apple; x; apple" gives "7,x".
-        If Not fh_pouzite.ContainsKey(fc_tmp) Then
-          fh_pouzite(fc_tmp) = Nothing
+        If Not fh_pouzite.ContainsKey(fc_hodnotaUpper) Then
+          fh_pouzite(fc_hodnotaUpper) = Nothing
 
           If fc_id_sb.Length > 0 Then fc_id_sb.Append(mc_oddelovacValues)
           Dim fo_item As CKROBComboBoxItem = Nothing
-          If mo_itemsHash.TryGetValue(fc_tmp, fo_item) Then
+          If mo_itemsHash.TryGetValue(fc_hodnotaUpper, fo_item) Then
             fc_id_sb.Append(fo_item.Id)
           Else
             fc_id_sb.Append(fc_hodnota2)
@@ -288,14 +288,14 @@ Partial Public Class CMultiCheckBox
       Dim fh_pouzite As Dictionary(Of String, Object) = Me.UsedItems(True)
 
       Dim fn_vysledek As Integer = 0
-      Dim fn_koeficinet As Long = 1
+      Dim fn_koeficient As Long = 1
 
       For fn_i As Integer = 0 To Math.Min(Me.Items.Count, 31) - 1
         If fh_pouzite.ContainsKey(Me.Items(fn_i).UpperText.Trim()) Then
-          fn_vysledek = fn_vysledek Or CInt(fn_koeficinet)
+          fn_vysledek = fn_vysledek Or CInt(fn_koeficient)
         End If
 
-        fn_koeficinet = fn_koeficinet * 2
+        fn_koeficient = fn_koeficient * 2
       Next
 
       Return fn_vysledek

@@ -60,7 +60,7 @@ Public Class DataGridViewSeeker
 
     Private Sub txtFind_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtFind.KeyDown
         '
-        Dim i2 As Integer
+        Dim fi_TargetRow As Integer
         '
         If e.KeyCode = Windows.Forms.Keys.Down Then
             If scbFind.Value < scbFind.Maximum Then
@@ -96,16 +96,16 @@ Public Class DataGridViewSeeker
             If scbFind.Maximum = 0 AndAlso Not Grid.CurrentCell Is Nothing Then
                 ' Pages by the number of fully shown rows, clamped to the grid: from row 5 with 20
                 ' rows shown it goes to row 0.
-                i2 = Math.Min(Math.Max(0, Grid.CurrentCell.RowIndex - Grid.DisplayedRowCount(False)), Grid.Rows.Count - 1)
-                Grid.CurrentCell = Grid.Rows(i2).Cells(Me.GridSelectColumn)
+                fi_TargetRow = Math.Min(Math.Max(0, Grid.CurrentCell.RowIndex - Grid.DisplayedRowCount(False)), Grid.Rows.Count - 1)
+                Grid.CurrentCell = Grid.Rows(fi_TargetRow).Cells(Me.GridSelectColumn)
             End If
             '
             e.Handled = True
         ElseIf e.KeyCode = Windows.Forms.Keys.PageDown Then
             If scbFind.Maximum = 0 AndAlso Not Grid.CurrentCell Is Nothing Then
                 ' From row 5 with 20 rows shown and 10 rows in all it goes to row 9.
-                i2 = Math.Min(Math.Max(0, Grid.CurrentCell.RowIndex + Grid.DisplayedRowCount(False)), Grid.Rows.Count - 1)
-                Grid.CurrentCell = Grid.Rows(i2).Cells(Me.GridSelectColumn)
+                fi_TargetRow = Math.Min(Math.Max(0, Grid.CurrentCell.RowIndex + Grid.DisplayedRowCount(False)), Grid.Rows.Count - 1)
+                Grid.CurrentCell = Grid.Rows(fi_TargetRow).Cells(Me.GridSelectColumn)
             End If
             '
             e.Handled = True
@@ -121,7 +121,7 @@ Public Class DataGridViewSeeker
         Dim fc_Veta As String
         Dim fc_VetaUpper As String
         Dim fi_Row As Integer
-        Dim fc_K As String
+        Dim fc_Veta2 As String
         '
         ' Ošetření v případě multiline :
         If fc_Text.Contains(vbLf) Then
@@ -155,11 +155,11 @@ Public Class DataGridViewSeeker
                         ' Column 2 is tried only when column 1 misses, so a row is listed once,
                         ' with the text that matched.
                         If Not Me.GridColumn2 Is Nothing Then
-                            fc_K = CType(Grid.Rows(fi_Row).DataBoundItem, Data.DataRowView).Row.Item(Me.GridColumn2).ToString
-                            fc_VetaUpper = fc_K.ToUpper
+                            fc_Veta2 = CType(Grid.Rows(fi_Row).DataBoundItem, Data.DataRowView).Row.Item(Me.GridColumn2).ToString
+                            fc_VetaUpper = fc_Veta2.ToUpper
                             '
                             If fc_VetaUpper.Contains(fc_Text) Then
-                                mo_Nalezeno.Add(fi_Row, fc_K)
+                                mo_Nalezeno.Add(fi_Row, fc_Veta2)
                             End If
                         End If
                     End If

@@ -100,14 +100,14 @@ Partial Public Class OnlyItemsTextBox
         End If
     End Sub
     Private Sub OnlyItemsTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.TextChanged
-        Dim lc_tmp As String
-        Dim lc_tmp2 As String
-        lc_tmp = Text
-        lc_tmp2 = lc_tmp.ToUpper
+        Dim lc_text As String
+        Dim lc_textUpper As String
+        lc_text = Text
+        lc_textUpper = lc_text.ToUpper
 
         Dim ln_pos As Integer
         Dim ln_i As Integer
-        Dim ln_ss As Integer
+        Dim ln_selStart As Integer
         If ml_doplnovatText Then
             ShowItems()
             ln_pos = -1
@@ -115,7 +115,7 @@ Partial Public Class OnlyItemsTextBox
                 ' The first item in list order whose start matches the text, ignoring case, wins,
                 ' and the text then takes that item's casing.
                 For ln_i = 0 To mo_items.lstItems.Items.Count - 1
-                    If mo_items.lstItems.Items(ln_i).ToString.ToUpper.IndexOf(lc_tmp2) = 0 Then
+                    If mo_items.lstItems.Items(ln_i).ToString.ToUpper.IndexOf(lc_textUpper) = 0 Then
                         ln_pos = ln_i
                         Exit For
                     End If
@@ -125,11 +125,11 @@ Partial Public Class OnlyItemsTextBox
             If ln_pos <> -1 Then
                 ml_doplnovatText = False
                 Try
-                    ln_ss = lc_tmp.Length
+                    ln_selStart = lc_text.Length
                     Text = mo_items.lstItems.Items(ln_pos).ToString
                     ' Only the completed part is selected, so the next typed character replaces
                     ' it. Typing "pr" against "Praha" gives selection start 2, length 3.
-                    Me.Select(ln_ss, Text.Length - ln_ss)
+                    Me.Select(ln_selStart, Text.Length - ln_selStart)
                 Finally
                     ml_doplnovatText = True
                 End Try

@@ -9,7 +9,7 @@ Public Module PracCest
     ''' AlternativniNacteniImageListu reads all four by the same key.
     ''' </summary>
     Private NacteneImageListy_Bitmapy As Dictionary(Of String, List(Of Bitmap)) = New Dictionary(Of String, List(Of Bitmap))
-    Private NacteneImageListy_TraspColor As Dictionary(Of String, Color) = New Dictionary(Of String, Color)
+    Private NacteneImageListy_TranspColor As Dictionary(Of String, Color) = New Dictionary(Of String, Color)
     Private NacteneImageListy_Velikost As Dictionary(Of String, System.Drawing.Size) = New Dictionary(Of String, System.Drawing.Size)
     Private NacteneImageListy_Barvy As Dictionary(Of String, ColorDepth) = New Dictionary(Of String, ColorDepth)
     '
@@ -89,7 +89,7 @@ Public Module PracCest
         ' list they were captured from.
         fo_ImageList.ImageSize = NacteneImageListy_Velikost(fc_Klic)
         fo_ImageList.ColorDepth = NacteneImageListy_Barvy(fc_Klic)
-        fo_ImageList.TransparentColor = NacteneImageListy_TraspColor(fc_Klic)
+        fo_ImageList.TransparentColor = NacteneImageListy_TranspColor(fc_Klic)
         Dim l_Bitmap As Bitmap
         For Each l_Bitmap In NacteneImageListy_Bitmapy(fc_Klic)
             fo_ImageList.Images.Add(l_Bitmap)
@@ -103,7 +103,7 @@ Public Module PracCest
             l_ListOfBitmapsTmp.Add(l_Bitmap)
         Next
         NacteneImageListy_Bitmapy.Add(fc_Klic, l_ListOfBitmapsTmp)
-        NacteneImageListy_TraspColor.Add(fc_Klic, fo_ImageList.TransparentColor)
+        NacteneImageListy_TranspColor.Add(fc_Klic, fo_ImageList.TransparentColor)
         NacteneImageListy_Velikost.Add(fc_Klic, fo_ImageList.ImageSize)
         NacteneImageListy_Barvy.Add(fc_Klic, fo_ImageList.ColorDepth)
     End Sub

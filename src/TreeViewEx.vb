@@ -23,10 +23,10 @@ Public Class TreeViewEx
     ''' <summary>
     ''' A Nothing parent adds the node at the root level. Returns the new node with its Tag set.
     ''' </summary>
-    Public Shared Function PridejNode(ByVal fo_TreeVew As System.Windows.Forms.TreeView, ByVal fo_parent As System.Windows.Forms.TreeNode, ByVal fc_nazev As String, ByVal fo_tag As Object) As TreeNode
+    Public Shared Function PridejNode(ByVal fo_TreeView As System.Windows.Forms.TreeView, ByVal fo_parent As System.Windows.Forms.TreeNode, ByVal fc_nazev As String, ByVal fo_tag As Object) As TreeNode
         Dim lo_TN As System.Windows.Forms.TreeNode
         If fo_parent Is Nothing Then
-            lo_TN = fo_TreeVew.Nodes.Add(fc_nazev)
+            lo_TN = fo_TreeView.Nodes.Add(fc_nazev)
         Else
             lo_TN = fo_parent.Nodes.Add(fc_nazev)
         End If
@@ -76,7 +76,7 @@ Public Class TreeViewEx
     End Sub
 
     'ulozi stav rozbaleni vsech nodu v treeview
-    Public Shared Property StavRozbaleni(ByVal fo_TreeVew As System.Windows.Forms.TreeView) As Dictionary(Of TreeNode, Boolean)
+    Public Shared Property StavRozbaleni(ByVal fo_TreeView As System.Windows.Forms.TreeView) As Dictionary(Of TreeNode, Boolean)
         Get
             ' Walks the tree breadth-first and records every node, keyed by the node object
             ' itself.
@@ -84,7 +84,7 @@ Public Class TreeViewEx
             Dim lo_uzelkyNaFronte As New Queue(Of TreeNode)
 
             'inicializuj frontu
-            For Each lo_uzel As TreeNode In fo_TreeVew.Nodes
+            For Each lo_uzel As TreeNode In fo_TreeView.Nodes
                 lo_uzelkyNaFronte.Enqueue(lo_uzel)
             Next
 
@@ -104,7 +104,7 @@ Public Class TreeViewEx
             Dim lo_uzelkyNaFronte As New Queue(Of TreeNode)
 
             'inicializuj frontu
-            For Each lo_uzel As TreeNode In fo_TreeVew.Nodes
+            For Each lo_uzel As TreeNode In fo_TreeView.Nodes
                 lo_uzelkyNaFronte.Enqueue(lo_uzel)
             Next
 
@@ -130,13 +130,13 @@ Public Class TreeViewEx
 #End Region
 
     'udaje o scrollbarech
-    Public Shared Property ScrollbarVerticalPosition(ByVal fo_TreeVew As System.Windows.Forms.TreeView) As Int32
+    Public Shared Property ScrollbarVerticalPosition(ByVal fo_TreeView As System.Windows.Forms.TreeView) As Int32
         Get
             ' Reading Handle creates the window handle if it does not exist yet.
-            Return GetScrollPos(fo_TreeVew.Handle, SB_VERT)
+            Return GetScrollPos(fo_TreeView.Handle, SB_VERT)
         End Get
         Set(ByVal value As Int32)
-            SetScrollPos(fo_TreeVew.Handle, SB_VERT, value, True)
+            SetScrollPos(fo_TreeView.Handle, SB_VERT, value, True)
         End Set
     End Property
 
