@@ -912,7 +912,7 @@ Partial Public Class CMultiCheckBox
       ' Projede od posledniho, aby zustala nalezena prvni odpovidajici polozka
       For fn_i As Integer = mo_itemsList.Count - 1 To 0 Step -1
         ' Kontolujeme, jestli pocatecni text odpovida 
-        Dim fo_item As CKROBComboBoxItem = CType(mo_itemsList(fn_i), CKROBComboBoxItem)
+        Dim fo_item As CKROBComboBoxItem = mo_itemsList(fn_i)
         ' The loop runs from the last item back, so fn_index ends on the first matching item in
         ' list order. The match ignores case. An item whose length equals the typed text is an
         ' exact match and stops the search. Otherwise fl_vicevariant stays set. For example, with

@@ -292,13 +292,13 @@ Partial Public Class TELDALINComboBox
     If mo_items.Count = 0 Then
       Return Nothing
     Else
-      Return (CType(mo_items(0), CKROBComboBoxItem)).Id
+      Return CType(mo_items(0), CKROBComboBoxItem).Id
     End If
   End Function
 
   Public Function GetValue(ByVal fn_index As Integer) As Object
     If fn_index >= 0 AndAlso fn_index < mo_items.Count Then
-      Return (CType(mo_items(fn_index), CKROBComboBoxItem)).Id
+      Return CType(mo_items(fn_index), CKROBComboBoxItem).Id
     Else
       Return Nothing
     End If

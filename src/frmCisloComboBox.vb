@@ -154,7 +154,7 @@ Friend Class frmCisloComboBox
 
         ' The field is written after every key, so closing by cancel or deactivation leaves the
         ' last shown value in it.
-        Me.ParentControl.CisloFloat = CDbl(Me.Displej.Cislo)
+        Me.ParentControl.CisloFloat = Me.Displej.Cislo
     End Sub
 
     Private Sub ProvedOperaci()
