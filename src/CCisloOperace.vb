@@ -26,12 +26,12 @@ Friend Class CCisloOperace
         If mn_pocetDesMist = 0 Then
             mn_cislo = mn_cislo * 10 + ln_cifra
         Else
-            Dim lc_delitel As Double = 1
+            Dim ln_delitel As Double = 1
             For i As Integer = 1 To mn_pocetDesMist
-                lc_delitel = lc_delitel / 10
+                ln_delitel = ln_delitel / 10
             Next
 
-            mn_cislo = mn_cislo + ln_cifra * lc_delitel
+            mn_cislo = mn_cislo + ln_cifra * ln_delitel
             mn_pocetDesMist += 1
         End If
     End Sub
@@ -48,12 +48,12 @@ Friend Class CCisloOperace
             mn_pocetDesMist = 0
         Else
             mn_pocetDesMist -= 1
-            Dim lc_delitel As Double = 1
+            Dim ln_delitel As Double = 1
             For i As Integer = 1 To mn_pocetDesMist - 1
-                lc_delitel = lc_delitel * 10
+                ln_delitel = ln_delitel * 10
             Next
 
-            mn_cislo = Fix(mn_cislo * lc_delitel) / lc_delitel
+            mn_cislo = Fix(mn_cislo * ln_delitel) / ln_delitel
         End If
     End Sub
 
@@ -63,11 +63,11 @@ Friend Class CCisloOperace
         End Get
         Set(ByVal value As Double)
             mn_cislo = value
-            Dim lc_delitel As Double = 1
+            Dim ln_delitel As Double = 1
             mn_pocetDesMist = 0
             ' Finds how many decimals reproduce the value; the point counts too, so 2.5 gives 2.
-            Do While mn_cislo <> Int(mn_cislo * lc_delitel) / lc_delitel
-                lc_delitel *= 10
+            Do While mn_cislo <> Int(mn_cislo * ln_delitel) / ln_delitel
+                ln_delitel *= 10
                 mn_pocetDesMist += 1
             Loop
             If mn_pocetDesMist > 0 Then mn_pocetDesMist += 1

@@ -47,22 +47,22 @@ Public Class CasTextBox
     End Sub
 
     Private Sub CasTextBox_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.EnabledChanged
-        Dim ln_color As Color
+        Dim lo_color As Color
 
         Me.SuspendLayout()
         If Me.Enabled Then
             ' Image 0 is the ready image and 3 the disabled one; the paint handler adds 4 for the
             ' interval set.
             mn_CasImageIndex = 0 '"CasReady.bmp"
-            ln_color = TeldalinLNG.Skinovani.Barva("SystemColors.Window", True, False)
+            lo_color = TeldalinLNG.Skinovani.Barva("SystemColors.Window", True, False)
         Else
             mn_CasImageIndex = 3 '"CasDisabled.bmp"
-            ln_color = TeldalinLNG.Skinovani.Barva("SystemColors.ButtonFace", True, False)
+            lo_color = TeldalinLNG.Skinovani.Barva("SystemColors.ButtonFace", True, False)
         End If
         Me.imgCas.Refresh()
-        Me.txtPodklad.BackColor = ln_color
-        Me.lblHodiny.BackColor = ln_color
-        Me.lblMinuty.BackColor = ln_color
+        Me.txtPodklad.BackColor = lo_color
+        Me.lblHodiny.BackColor = lo_color
+        Me.lblMinuty.BackColor = lo_color
         Me.ResumeLayout()
     End Sub
     Public Sub ZobrazovatNulovyCas()

@@ -35,22 +35,22 @@ Partial Public Class DatumTextBox
 
         Me.SuspendLayout()
 
-        Dim FA_Barva As System.Drawing.Color
+        Dim lo_Barva As System.Drawing.Color
 
         If Me.Enabled Then
             ' Image indices: 0 normal, 1 pressed, 2 hover, 3 disabled.
             mn_CalenImageIndex = 0
             'Stav enabled
-            FA_Barva = Skinovani.Barva("SystemColors.Window", True)
+            lo_Barva = Skinovani.Barva("SystemColors.Window", True)
         Else
             mn_CalenImageIndex = 3
-            FA_Barva = Skinovani.Barva("SystemColors.ButtonFace", True)
+            lo_Barva = Skinovani.Barva("SystemColors.ButtonFace", True)
         End If
 
         imgCalen.Refresh()
-        Me.txtPodklad.BackColor = FA_Barva
-        lblDen.BackColor = FA_Barva
-        lblMesic.BackColor = FA_Barva
+        Me.txtPodklad.BackColor = lo_Barva
+        lblDen.BackColor = lo_Barva
+        lblMesic.BackColor = lo_Barva
 
         Me.ResumeLayout()
 

@@ -13,8 +13,8 @@ Public Class GraphicLink
     ''' </summary>
     Public Event Click()
 
-    Dim mn_normalColor As Color     ' normal (tusnej underline)
-    Dim mn_selColor As Color        ' mouse over (normal underline)
+    Dim mo_normalColor As Color     ' normal (tusnej underline)
+    Dim mo_selColor As Color        ' mouse over (normal underline)
 
     Dim mo_imageList As ImageList
     Dim mn_imageIndex As Integer
@@ -34,11 +34,11 @@ Public Class GraphicLink
         TeldalinLNG.Skinovani.AplikujSkin(Me, "")
 
         ' Barvy by meli byt v resources, ale i v designeru
-        mn_normalColor = Color.FromArgb(33, 93, 198)
-        mn_selColor = Color.FromArgb(66, 142, 255)
+        mo_normalColor = Color.FromArgb(33, 93, 198)
+        mo_selColor = Color.FromArgb(66, 142, 255)
         ' Set after AplikujSkin, so these colours replace whatever caption colour the skin
         ' applied.
-        lblText.ForeColor = mn_normalColor
+        lblText.ForeColor = mo_normalColor
         mo_imageList = Nothing
         ' -1 means no image is drawn.
         mn_imageIndex = -1
@@ -54,10 +54,10 @@ Public Class GraphicLink
             lblText.ForeColor = Color.Silver
             lblText.Font = New Font(lblText.Font, FontStyle.Regular)
         ElseIf ml_selected Then
-            lblText.ForeColor = mn_selColor
+            lblText.ForeColor = mo_selColor
             lblText.Font = New Font(lblText.Font, FontStyle.Underline)
         Else
-            lblText.ForeColor = mn_normalColor
+            lblText.ForeColor = mo_normalColor
             lblText.Font = New Font(lblText.Font, FontStyle.Regular)
         End If
     End Sub
@@ -79,10 +79,10 @@ Public Class GraphicLink
 
     Public Property NormalColor() As Color
         Get
-            Return mn_normalColor
+            Return mo_normalColor
         End Get
         Set(ByVal Value As Color)
-            mn_normalColor = Value
+            mo_normalColor = Value
             UpdateFont()
             Me.Refresh()
         End Set
@@ -90,10 +90,10 @@ Public Class GraphicLink
 
     Public Property SelectColor() As Color
         Get
-            Return mn_selColor
+            Return mo_selColor
         End Get
         Set(ByVal Value As Color)
-            mn_selColor = Value
+            mo_selColor = Value
             UpdateFont()
             Me.Refresh()
         End Set

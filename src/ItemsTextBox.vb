@@ -17,7 +17,7 @@ Public Class ItemsTextBox
     Private ml_showItems As Boolean
     Private ml_showingItems As Boolean
 
-    Private ml_visibleItemsCountLimit As Integer = 0        ' maximalni pocet zobrazenych polozek v listboxu
+    Private mn_visibleItemsCountLimit As Integer = 0        ' maximalni pocet zobrazenych polozek v listboxu
 
     Private mo_source As DataTable                          ' pokud je nothing, tak se listbox nebude plnit
     Private mc_povoleneOddelovace As String = ";,-"         ' oddelovace seznamu
@@ -67,10 +67,10 @@ Public Class ItemsTextBox
 
     Public Property VisibleItemsCountLimit() As Integer
         Get
-            Return ml_visibleItemsCountLimit
+            Return mn_visibleItemsCountLimit
         End Get
         Set(ByVal Value As Integer)
-            ml_visibleItemsCountLimit = Value
+            mn_visibleItemsCountLimit = Value
         End Set
     End Property
 
@@ -223,10 +223,10 @@ Public Class ItemsTextBox
 
         If Me.mo_items.lstItems.Items.Count > 0 Then
             Me.mo_items.Location = Me.Parent.PointToScreen(New System.Drawing.Point(Me.Bounds.Left, Me.Bounds.Bottom))
-            If ml_visibleItemsCountLimit > 0 Then
+            If mn_visibleItemsCountLimit > 0 Then
                 ' E.g. ItemHeight 13 with a limit of 5 gives 69. Without a limit the form keeps
                 ' its current height.
-                mo_items.Height = (Me.mo_items.lstItems.ItemHeight * ml_visibleItemsCountLimit) + 4
+                mo_items.Height = (Me.mo_items.lstItems.ItemHeight * mn_visibleItemsCountLimit) + 4
             End If
             ' ml_hideItems is False while Show runs, so LostFocus does not hide the list that is
             ' just opening. Focus then returns to the box, and Finally restores both flags even if

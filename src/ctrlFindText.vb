@@ -358,19 +358,19 @@ Public Class ctrlFindText
         ' The index is clamped to 0..Count-1, and CurrentResultChanged fires only when it really
         ' changes. For example, with 3 items at index 2, Next asks for 3, stays at 2, and raises
         ' nothing.
-        Dim ln_result As Boolean = False        ' bude true pokud dojde ke zmene indexu vysledku
+        Dim ll_result As Boolean = False        ' bude true pokud dojde ke zmene indexu vysledku
 
         If _Result Is Nothing Then Return
 
         ' normaliuzjeme index
         If fn_index < 0 Then
-            If _ResultIndex <> 0 Then ln_result = True
+            If _ResultIndex <> 0 Then ll_result = True
             _ResultIndex = 0
         ElseIf fn_index >= _Result.Count Then
-            If _ResultIndex <> _Result.Count - 1 Then ln_result = True
+            If _ResultIndex <> _Result.Count - 1 Then ll_result = True
             _ResultIndex = _Result.Count - 1
         Else
-            If _ResultIndex <> fn_index Then ln_result = True
+            If _ResultIndex <> fn_index Then ll_result = True
             _ResultIndex = fn_index
         End If
 
@@ -402,7 +402,7 @@ Public Class ctrlFindText
         RefreshImgResultNext()
 
         ' vyvolani zmeny indexu
-        If ln_result Then
+        If ll_result Then
             RaiseEvent CurrentResultChanged(fn_type)
         End If
     End Sub

@@ -77,15 +77,15 @@ Public Class frmCasovePasmoComboBox
 
     Private Sub Prepocti()
         If ParentControl.PlatnyLokalDatumCas Then
-            Dim mf_MojePasmoUTC As Double
+            Dim ld_MojePasmoUTC As Double
             ' Daylight saving time for SEČ is judged on the local date by this machine's rules,
             ' not by the selected zone.
             If ParentControl.LokalDatumCas.IsDaylightSavingTime() Then
                 lblSECLetni.Text = TELDALINDefine.MojePasmo & ": " & TELDALINDefine.LetniCas
-                mf_MojePasmoUTC = TELDALINDefine.MojePasmoUTC + 1
+                ld_MojePasmoUTC = TELDALINDefine.MojePasmoUTC + 1
             Else
                 lblSECLetni.Text = TELDALINDefine.MojePasmo & ": " & TELDALINDefine.ZimniCas
-                mf_MojePasmoUTC = TELDALINDefine.MojePasmoUTC
+                ld_MojePasmoUTC = TELDALINDefine.MojePasmoUTC
             End If
 
 
@@ -122,7 +122,7 @@ Public Class frmCasovePasmoComboBox
                 ' The offset is the zone's UTC offset (+1 if its box is checked) minus SEČ's. With
                 ' UTCPosun 5 checked and MojePasmoUTC 1 in summer: 6 - 2 = 4, so SEČ time is the
                 ' local time minus 4 hours.
-                Dim ld_posun_od_SEC As Double = ld_posun - mf_MojePasmoUTC
+                Dim ld_posun_od_SEC As Double = ld_posun - ld_MojePasmoUTC
                 lblPosun.Text = CasovePasmoTextBox.CasovyPosunDoubleNaString(ld_posun_od_SEC)
                 lblSECDatum.Text = ParentControl.LokalDatumCas.AddHours(-ld_posun_od_SEC).ToString("d/M/yyyy")
                 lblSECCas.Text = ParentControl.LokalDatumCas.AddHours(-ld_posun_od_SEC).ToString("H:mm")

@@ -66,18 +66,18 @@ Friend Class frmCisloComboBox
     ''' backspace, 48-57 digits, 44/46 separator, 99 clear all, 101 clear entry, 109 sign,
     ''' 43/45/42/47 operators, 61 equals.
     ''' </summary>
-    Private Sub Tlacitko(ByRef fc_kod As Integer)
+    Private Sub Tlacitko(ByRef fn_kod As Integer)
         Dim lo_temp As CCisloOperace
 
         ' Operace coNic means a number is being typed. Any other value means an operator was just
         ' chosen, so a further operator only replaces it, and backspace, separator and sign are
         ' ignored.
         If Me.Displej.Operace = CCisloOperace.coNic Then
-            Select Case fc_kod
+            Select Case fn_kod
                 Case 8
                     Me.Displej.OdeberCifru()
                 Case 48 To 57
-                    Me.Displej.PridejCifru(fc_kod - 48)
+                    Me.Displej.PridejCifru(fn_kod - 48)
                 Case 44, 46
                     ' Only the first separator counts. Later ones do nothing.
                     If Me.Displej.PocetDesMist = 0 Then Me.Displej.PocetDesMist = 1
@@ -113,7 +113,7 @@ Friend Class frmCisloComboBox
             End Select
 
         Else
-            Select Case fc_kod
+            Select Case fn_kod
                 Case 48 To 57
                     'Pokud nebyla diskutovana zadna operace v zasobniku, je zadavano souhrnne cislo
                     If Not Me.Displej.Operace = CCisloOperace.coRovnaSe Then
@@ -125,7 +125,7 @@ Friend Class frmCisloComboBox
                     End If
                     Me.Displej.Cislo = 0
                     Me.Displej.Operace = CCisloOperace.coNic
-                    Me.Displej.PridejCifru(fc_kod - 48)
+                    Me.Displej.PridejCifru(fn_kod - 48)
                 Case 99
                     Me.Displej.Cislo = 0
                     Me.Displej.Operace = CCisloOperace.coNic
