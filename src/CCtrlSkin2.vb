@@ -14,27 +14,27 @@ Public Class CCtrlSkin2
 
         For Each skin As CSkin In SlovnikVsechSkinu.Values
 
-            Dim wid As New RadioButton
-            wid.Tag = skin
-            wid.Appearance = Appearance.Button
-            wid.AutoSize = False
+            Dim volba As New RadioButton
+            volba.Tag = skin
+            volba.Appearance = Appearance.Button
+            volba.AutoSize = False
             ' Subtracting the margins and 25 more pixels keeps each button narrower than the
             ' panel, so every row holds exactly one skin.
-            wid.Width = flSkiny.Width - flSkiny.Margin.Left - flSkiny.Margin.Right - 25
-            wid.Height = 250
-            wid.TextAlign = ContentAlignment.BottomCenter
-            wid.Image = skin.Nahled(Nahled)
-            wid.Text = skin.Nazev
-            Me.flSkiny.Controls.Add(wid)
+            volba.Width = flSkiny.Width - flSkiny.Margin.Left - flSkiny.Margin.Right - 25
+            volba.Height = 250
+            volba.TextAlign = ContentAlignment.BottomCenter
+            volba.Image = skin.Nahled(Nahled)
+            volba.Text = skin.Nazev
+            Me.flSkiny.Controls.Add(volba)
         Next
     End Sub
 
     Public Sub UlozVyber()
 
         ' Saves nothing when no button is checked.
-        For Each wid As RadioButton In Me.flSkiny.Controls
-            If wid.Checked Then
-                NastavSkin(wid.Tag)
+        For Each volba As RadioButton In Me.flSkiny.Controls
+            If volba.Checked Then
+                NastavSkin(volba.Tag)
             End If
         Next
     End Sub
