@@ -144,9 +144,7 @@ Public Class NadrzTextBox
                 ' needle.
                 txtStav.Text = Value.ToString(mc_maska)
             End If
-            Using lo_grPanel As Graphics = pnlPalivomer.CreateGraphics
-                PalivomerPaint(lo_grPanel)
-            End Using
+            PalivomerPaint()
             RaiseEvent TextChanged(Me)
         End Set
     End Property
@@ -200,9 +198,7 @@ Public Class NadrzTextBox
                 txtStav.Text = mc_poslStav
             End If
         End If
-        Using lo_grPanel As Graphics = pnlPalivomer.CreateGraphics
-            PalivomerPaint(lo_grPanel)
-        End Using
+        PalivomerPaint()
         RaiseEvent TextChanged(Me)
     End Sub
 
@@ -432,6 +428,14 @@ Public Class NadrzTextBox
         lo_gr.Dispose()
 
         'Vykreslení doopravdického palivomeru
+        PalivomerPaint()
+    End Sub
+
+    ''' <summary>
+    ''' Draws the gauge on the panel at once, outside Paint. Disposing the panel's Graphics flushes
+    ''' it; under Mono nothing shows before that.
+    ''' </summary>
+    Private Sub PalivomerPaint()
         Using lo_grPanel As Graphics = pnlPalivomer.CreateGraphics
             PalivomerPaint(lo_grPanel)
         End Using
