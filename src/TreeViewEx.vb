@@ -112,8 +112,9 @@ Public Class TreeViewEx
             While lo_uzelkyNaFronte.Count > 0
                 Dim lo_uzel As TreeNode = lo_uzelkyNaFronte.Dequeue
 
-                'nastav stav; a node added since saving keeps its own
+                'nastav stav
                 If Not value.ContainsKey(lo_uzel) Then
+                    ' A node added since saving keeps its own state.
                 ElseIf value(lo_uzel) Then
                     lo_uzel.Expand()
                 Else
