@@ -1,7 +1,7 @@
 Public Class CasovePasmoTextBoxTests
     ''' <summary>The zone table of the Friend module TeldaLiaModule.</summary>
     Private Shared Function CasovaPasma() As SortedDictionary(Of String, CCasovePasmo)
-        Return GetType(CCasovePasmo).Assembly.GetType("TeldaLia.TeldaLiaModule").GetMethod("CasovaPasma").Invoke(Nothing, Nothing)
+        Return Zavolej(GetType(CCasovePasmo).Assembly.GetType("TeldaLia.TeldaLiaModule"), "CasovaPasma")
     End Function
     ''' <summary>The sign was taken from the integer hour, so "-0:30" read as +0.5.</summary>
     <Fact>
